@@ -1,0 +1,64 @@
+Partial Public Class Form1
+    Inherits System.Windows.Forms.Form
+
+
+    Friend WithEvents ToolStripMenuItem31 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem32 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents lblModified As System.Windows.Forms.Label
+    Friend WithEvents contextLHc As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ToolStripMenuItem33 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem34 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem35 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem36 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem37 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem38 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem39 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem40 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem41 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem42 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem43 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem44 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem45 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem46 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem47 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem48 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents lblCloudsColors As System.Windows.Forms.Label
+    Friend WithEvents TabPage_Objects As System.Windows.Forms.TabPage
+    Friend WithEvents cbTemplate As System.Windows.Forms.ComboBox
+    Friend WithEvents dgMonsters As System.Windows.Forms.DataGridView
+    Friend WithEvents Column8 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column9 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column10 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents dgObjects As System.Windows.Forms.DataGridView
+    Friend WithEvents DataGridViewTextBoxColumn3 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn4 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column11 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn5 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents cbDirection As System.Windows.Forms.ComboBox
+    Friend WithEvents chkAutoObjMM As System.Windows.Forms.CheckBox
+    Friend WithEvents btnRebuildMM As System.Windows.Forms.Button
+    Friend WithEvents grpShow As System.Windows.Forms.GroupBox
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents btnClearObject As System.Windows.Forms.Button
+    Friend WithEvents grpFlags As System.Windows.Forms.GroupBox
+    Friend WithEvents grpFullMap As System.Windows.Forms.GroupBox
+    Friend WithEvents btnAutoSleep As System.Windows.Forms.Button
+    Friend WithEvents btnNoSleepFlag_Remove As System.Windows.Forms.Button
+    Friend WithEvents btnNoSleepFlag As System.Windows.Forms.Button
+    Friend WithEvents lblAbout As System.Windows.Forms.Label
+    Friend WithEvents btnTextCodes As System.Windows.Forms.Button
+    Friend WithEvents dgEventsSummary As System.Windows.Forms.DataGridView
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents btnEventAdd As System.Windows.Forms.Button
+    Friend WithEvents btnEventClear As System.Windows.Forms.Button
+    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents btnHex As System.Windows.Forms.Button
+    Friend WithEvents grpFlags2 As System.Windows.Forms.GroupBox
+    Friend WithEvents btnAutoEventRemove As System.Windows.Forms.Button
+    Friend WithEvents btnAutoEvent As System.Windows.Forms.Button
+    Friend WithEvents Column12 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column13 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column14 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column15 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column16 As System.Windows.Forms.DataGridViewTextBoxColumn
+End Class
