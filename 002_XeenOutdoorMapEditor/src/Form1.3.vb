@@ -509,7 +509,7 @@ Partial Public Class Form1
     ''' Turns a palette button's name into the selected layer (1 LL, 2 LH, 3 high) and the picture
     ''' index. For example, "btnLH12" gives category 2 and value 12.
     ''' </summary>
-    Private Sub Click_Terrain(ByVal sender As Object, ByVal e As MouseEventArgs)
+    Private Sub Click_Terrain(ByVal sender As Object, ByVal e As EventArgs)
         Dim btn As Button
 
         btn = CType(sender, Button)

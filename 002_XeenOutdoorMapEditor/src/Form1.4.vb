@@ -6,6 +6,8 @@ Partial Public Class Form1
     'stores graphic lookup for light images
     Friend MOBValue As Byte
     Friend MOBNames As XeenMOBNames
+    Friend evtOpCodeLookup() As XeenOpCode
+    Friend aryMonImgXRef() As Integer
     'Handles MOB selection dialog
     Friend evtBoxNumber As Byte
     Dim selectedCategory As Integer

@@ -13,12 +13,12 @@ Partial Public Class Form1
     ''' </summary>
     Dim btnLL(15), btnLH(15), btnH(17), btnMonsters(15), btnObjects(15) As Button
     Dim cbFullMapFlags(10) As CheckBox
-    Dim currentMap As Integer = -1
+    Friend currentMap As Integer = -1
     ''' <summary>
     ''' This starts True so the checkbox handlers ignore events until the first DrawMap finishes.
     ''' </summary>
     Dim runningUpdate As Boolean = True
-    Dim picsLL(15) As Drawing.Bitmap
+    Friend picsLL(15) As Drawing.Bitmap
     Dim picsLH(15) As Drawing.Bitmap
     Dim picsLHc(15) As Drawing.Bitmap
     Dim picsHigh(17) As Drawing.Bitmap
@@ -26,7 +26,7 @@ Partial Public Class Form1
     ''' byte255 is the unused-slot marker in the monster lookup.
     ''' </summary>
     Dim byte0 As Byte = Convert.ToByte(0), byte255 As Byte = Convert.ToByte(255)
-    Dim toolStripNames(15) As String
+    Friend toolStripNames(15) As String
     ''' <summary>
     ''' These indexes match cbFullMapFlags. Flags 0 to 7 are bits 0 to 7 of byte 779, flags 8 and 9
     ''' are bits 6 and 7 of byte 778, and flag 10 is bit 6 of byte 781.
@@ -36,7 +36,7 @@ Partial Public Class Form1
     Dim directionLookup() As String = {"South", "West", "North", "East"}
     Dim categoryLookup() As String = {"[none]", "LL" & vbCrLf & "Ground", "LH" & vbCrLf & "Terrain", "High" & vbCrLf & "MiniMap", "Monsters", _
                                       "Objects", "No Sleep Flag", "Events", "Auto Event"}
-    Dim isClouds As Boolean = False
+    Friend isClouds As Boolean = False
 
     Public Sub New()
         InitializeComponent()

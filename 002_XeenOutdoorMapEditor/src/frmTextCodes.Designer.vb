@@ -1,0 +1,75 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmTextCodes
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.tbText = New System.Windows.Forms.TextBox()
+        Me.btnClose = New System.Windows.Forms.Button()
+        Me.SuspendLayout()
+        '
+        'tbText
+        '
+        Me.tbText.Location = New System.Drawing.Point(12, 12)
+        Me.tbText.Multiline = True
+        Me.tbText.Name = "tbText"
+        Me.tbText.ReadOnly = True
+        Me.tbText.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
+        Me.tbText.Size = New System.Drawing.Size(360, 200)
+        Me.tbText.TabIndex = 0
+        Me.tbText.Text = "Map text is stored one byte per character, and a 0 byte ends each line." & vbCrLf & vbCrLf & _
+            "Bytes 1 to 15 are control codes. The Text tab shows each one as ""&&N;"", where N is the byte in decimal: ""&&3;"" stands for byte 3." & vbCrLf & vbCrLf & _
+            "Type ""&&N;"" with N from 1 to 255 to write byte N; Save turns each code back into its byte. A code that is not a number, or is over 255, gives an error box."
+        '
+        'btnClose
+        '
+        Me.btnClose.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.btnClose.Location = New System.Drawing.Point(154, 222)
+        Me.btnClose.Name = "btnClose"
+        Me.btnClose.Size = New System.Drawing.Size(75, 23)
+        Me.btnClose.TabIndex = 1
+        Me.btnClose.Text = "Close"
+        Me.btnClose.UseVisualStyleBackColor = True
+        '
+        'frmTextCodes
+        '
+        Me.AcceptButton = Me.btnClose
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.CancelButton = Me.btnClose
+        Me.ClientSize = New System.Drawing.Size(384, 257)
+        Me.Controls.Add(Me.btnClose)
+        Me.Controls.Add(Me.tbText)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.Name = "frmTextCodes"
+        Me.ShowIcon = False
+        Me.ShowInTaskbar = False
+        Me.Text = "Text Codes"
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents tbText As System.Windows.Forms.TextBox
+    Friend WithEvents btnClose As System.Windows.Forms.Button
+
+End Class

@@ -1,0 +1,6 @@
+Public Class frmTextCodes
+
+    Private Sub btnClose_Click(sender As Object, e As EventArgs) Handles btnClose.Click
+        Close()
+    End Sub
+End Class
