@@ -1,5 +1,8 @@
 Imports System.Threading
 
+' The tests share the current directory and the dialog answers, so they run one at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' Drives the program's forms in a test: runs a body on its own STA thread (so each test gets
 ''' fresh default form instances) and answers the modal dialogs its handlers open, in order.
@@ -43,7 +46,7 @@ Friend Class Ui
                             End Sub)
         t.SetApartmentState(ApartmentState.STA)
         t.Start()
-        If Not t.Join(120000) Then Throw New TimeoutException("UI thread; dialogs seen: " & String.Join(" / ", Seen))
+        If Not t.Join(60000) Then Throw New TimeoutException("UI thread; dialogs seen: " & String.Join(" / ", Seen))
         If failure IsNot Nothing Then Throw New Exception(failure.Message & " (dialogs seen: " & String.Join(" / ", Seen) & ")", failure)
         If answers.Count > 0 Then Throw New Exception("Dialogs expected but not shown: " & answers.Count)
     End Sub

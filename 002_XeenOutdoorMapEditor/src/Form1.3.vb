@@ -429,7 +429,7 @@ Partial Public Class Form1
             With btnMonsters(x)
                 .Name = "btnMon" & x
                 .Width = 100
-                .Height = 21
+                .Height = 22
                 .Left = centerX
                 .Top = centerY
             End With
@@ -450,7 +450,7 @@ Partial Public Class Form1
             With btnObjects(x)
                 .Name = "btnObj" & x
                 .Width = 100
-                .Height = 21
+                .Height = 22
                 .Left = centerX
                 .Top = centerY
             End With

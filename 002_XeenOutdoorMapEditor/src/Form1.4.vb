@@ -241,8 +241,9 @@ Partial Public Class Form1
 
     Private Sub TextModified()
         ' The guard is needed because clearing and refilling the grid below raise its change
-        ' events, which would call this method again.
-        If runningUpdate = True Then Exit Sub
+        ' events, which would call this method again. Mono also raises RowsRemoved while the
+        ' grid's window is made and while it is disposed; only a created grid holds user edits.
+        If runningUpdate = True Or Not dgText.Created Then Exit Sub
         runningUpdate = True
 
         Dim rowCount As Integer = dgText.RowCount

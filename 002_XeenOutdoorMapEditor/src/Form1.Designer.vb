@@ -529,7 +529,7 @@ Partial Class Form1
         '
         Me.Button2.Location = New System.Drawing.Point(290, 315)
         Me.Button2.Name = "Button2"
-        Me.Button2.Size = New System.Drawing.Size(93, 19)
+        Me.Button2.Size = New System.Drawing.Size(93, 20)
         Me.Button2.TabIndex = 5
         Me.Button2.Text = "OpCode Search"
         Me.Button2.UseVisualStyleBackColor = True

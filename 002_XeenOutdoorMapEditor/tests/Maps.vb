@@ -70,4 +70,15 @@ Friend Module Maps
         GetType(Control).GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
             Invoke(c, {New MouseEventArgs(button, 1, 5, 5, 0)})
     End Sub
+
+    ''' <summary>Opens a palette button's menu and clicks one of its items, as a right-click would.</summary>
+    Public Sub Pick(menu As ContextMenuStrip, button As Control, item As ToolStripItem)
+        ' Mono sets SourceControl only when a right-click on the button opens the menu.
+        GetType(ContextMenuStrip).GetMethod("SetSourceControl", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+            Invoke(menu, {button})
+        menu.Show(button, Point.Empty)
+        GetType(ToolStrip).GetMethod("OnItemClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+            Invoke(menu, {New ToolStripItemClickedEventArgs(item)})
+        menu.Close()
+    End Sub
 End Module
