@@ -152,18 +152,25 @@ Public Class frmEventEditor
 
         runningUpdate = False
     End Sub
+    Private Sub dgEvents_UserAddedRow(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowEventArgs) Handles dgEvents.UserAddedRow
+        ' Mono adds the line the user typed without raising RowsAdded: it raises this as the current
+        ' cell moves on to the next new row, so the line just added, still without its x, is above it.
+        If e.Row.Index < 1 OrElse dgEvents.Rows(e.Row.Index - 1).Cells(0).Value IsNot Nothing Then Exit Sub
+        dgEvents_RowsAdded(sender, New DataGridViewRowsAddedEventArgs(e.Row.Index, 1))
+        dgEvents_CellValueChanged(sender, New DataGridViewCellEventArgs(4, e.Row.Index - 1))
+    End Sub
     Private Sub dgEvents_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgEvents.CellValueChanged
         'when a value in a cell is changed, check it out
         If runningUpdate Then Exit Sub
-        If e.RowIndex < 0 Then Exit Sub
+        ' Mono reads a line still being added as empty; dgEvents_UserAddedRow handles it once added.
+        If e.RowIndex < 0 OrElse dgEvents.Rows(e.RowIndex).IsNewRow Then Exit Sub
         Dim val As Integer
-
-        OpCodeDisplay(e.RowIndex)   'display the kiddie OpCode
 
         'check for a non-numeric value in the "OpCode" row. first column = 0
         If e.ColumnIndex = 4 Then
-            ' A non-numeric opcode becomes 1, then the value is clamped to 1..255. Writing it back
-            ' happens while runningUpdate is False.
+            ' A non-numeric opcode becomes 1, then the value is clamped to 1..255. It is written back
+            ' while runningUpdate is True, as Mono raises CellValueChanged again for every write.
+            runningUpdate = True
             If Not IsNumeric(dgEvents.Rows(e.RowIndex).Cells(e.ColumnIndex).Value) Then dgEvents.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = 1
 
             val = Convert.ToDouble(dgEvents.Rows(e.RowIndex).Cells(e.ColumnIndex).Value)
@@ -171,7 +178,10 @@ Public Class frmEventEditor
             If val > 255 Then val = 255
 
             dgEvents.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = val
+            runningUpdate = False
         End If
+
+        OpCodeDisplay(e.RowIndex)   'display the kiddie OpCode
     End Sub
 
     Private Sub btnUpdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUpdate.Click
