@@ -244,6 +244,12 @@ Partial Public Class Form1
         ' events, which would call this method again. Mono also raises RowsRemoved while the
         ' grid's window is made and while it is disposed; only a created grid holds user edits.
         If runningUpdate = True Or Not dgText.Created Then Exit Sub
+        ' Mono raises CellValueChanged while it still commits the edit, when a row being added
+        ' reads empty and the grid must not be rebuilt: the texts are taken once it is done.
+        If dgText.IsCurrentCellInEditMode Then
+            BeginInvoke(New MethodInvoker(AddressOf TextModified))
+            Exit Sub
+        End If
         runningUpdate = True
 
         Dim rowCount As Integer = dgText.RowCount
