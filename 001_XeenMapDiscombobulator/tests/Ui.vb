@@ -12,6 +12,7 @@ Friend Class Ui
     Public Shared Seen As New List(Of String)
     Private Shared answers As New Queue(Of Object)
     Private Shared handled As New HashSet(Of Form)
+    Private Shared dialogFailure As Exception
 
     ''' <summary>
     ''' Queues replies to the next dialogs: a button's text ("OK", "Yes", "No", "Cancel"), text for
@@ -29,6 +30,7 @@ Friend Class Ui
         Seen.Clear()
         answers.Clear()
         handled.Clear()
+        dialogFailure = Nothing
         Dim failure As Exception = Nothing
         Dim t As New Thread(Sub()
                                 Dim timer As New Windows.Forms.Timer With {.Interval = 40}
@@ -47,6 +49,7 @@ Friend Class Ui
         t.SetApartmentState(ApartmentState.STA)
         t.Start()
         If Not t.Join(60000) Then Throw New TimeoutException("UI thread; dialogs seen: " & String.Join(" / ", Seen))
+        If failure Is Nothing Then failure = dialogFailure
         If failure IsNot Nothing Then Throw New Exception(failure.Message & " (dialogs seen: " & String.Join(" / ", Seen) & ")", failure)
         If answers.Count > 0 Then Throw New Exception("Dialogs expected but not shown: " & answers.Count)
     End Sub
@@ -62,6 +65,14 @@ Friend Class Ui
             SyncLock answers
                 If answers.Count > 0 Then reply = answers.Dequeue() Else Seen.Add("(unexpected)")
             End SyncLock
+            ' Answered after this tick returns: Mono does not tick a timer again while its Tick runs,
+            ' and the answer may open further dialogs.
+            f.BeginInvoke(New MethodInvoker(Sub() Respond(f, reply)))
+        Next
+    End Sub
+
+    Private Shared Sub Respond(f As Form, reply As Object)
+        Try
             If TypeOf reply Is Action(Of Form) Then
                 CType(reply, Action(Of Form))(f)
             ElseIf CStr(reply).StartsWith("=") Then
@@ -70,7 +81,11 @@ Friend Class Ui
             Else
                 Click(f, CStr(reply))
             End If
-        Next
+        Catch ex As Exception
+            ' A failed assertion inside a dialog closes it and fails the test.
+            If dialogFailure Is Nothing Then dialogFailure = ex
+            f.Close()
+        End Try
     End Sub
 
     Public Shared Sub Click(f As Control, text As String)

@@ -81,4 +81,18 @@ Friend Module Maps
             Invoke(menu, {New ToolStripItemClickedEventArgs(item)})
         menu.Close()
     End Sub
+
+    ''' <summary>Types text into a grid cell and commits it, as a user's edit does.</summary>
+    Public Sub Type(grid As DataGridView, row As Integer, column As Integer, text As String)
+        grid.CurrentCell = grid.Rows(row).Cells(column)
+        grid.BeginEdit(True)
+        grid.EditingControl.Text = text
+        grid.EndEdit()
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Raises a grid's protected event method, as the matching mouse action does.</summary>
+    Public Sub Raise(grid As DataGridView, handler As String, args As EventArgs)
+        GetType(DataGridView).GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {args})
+    End Sub
 End Module
