@@ -38,7 +38,7 @@ Public Class frmEventEditor
 
                     OpCodeDisplay(dgRow)    'display the kiddie OpCode
 
-                    If i = 0 Then facing = .facing  'store the facing value to make my life easier
+                    If dgRow = 0 Then facing = .facing  'store the facing value to make my life easier
 
                     'do we have data?
                     If .hasData Then

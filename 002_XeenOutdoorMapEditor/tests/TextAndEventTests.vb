@@ -148,6 +148,22 @@ Public Class TextAndEventTests
     End Sub
 
     <Fact>
+    Public Sub ANewLineTakesTheFacingOfItsTilesFirstLine()
+        Dim maps As String = OneMap()
+        File.WriteAllBytes(Path.Combine(maps, "MAZE0005.EVT"), {5, 2, 2, 4, 0, 18, 5, 5, 5, 2, 0, 18})
+        Ui.Run(Sub()
+                   Dim f As Form1 = Open(maps)
+                   f.TabControl1.SelectedTab = f.TabPage_Events
+                   Ui.Answer(New Action(Of Form)(Sub(d)
+                                                     Type(CType(d, frmEventEditor).dgEvents, 1, 4, "7")
+                                                     Ui.Click(d, "Update/Close")
+                                                 End Sub))
+                   Raise(f.dgEventsSummary, "OnCellDoubleClick", New DataGridViewCellEventArgs(0, 1))
+                   Assert.Equal({2, 2}, Map(f).fEVT.events.Where(Function(ev) ev.x = 5).Select(Function(ev) CInt(ev.facing)))
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub TypingAMapNameChangesItAndSaveWritesIt()
         Dim maps As String = OneMap()
         Ui.Run(Sub()
