@@ -1,21 +1,13 @@
+''' <summary>MonsterChooser's dialog, listing the current world's objects.</summary>
 Public Class ObjectChooser
+    Inherits MonsterChooser
 
-    Private Sub ObjectChooser_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        ' Each row is "number: name", so the row index is the object number.
-        Dim names() As String = Form1.MOBNames.objNameD
-        If Form1.isClouds Then names = Form1.MOBNames.objNameC
-
-        lstNames.Items.Clear()
-        For x As Integer = 0 To names.Length - 1
-            lstNames.Items.Add(x & ": " & names(x))
-        Next
-        ' An empty slot (255) starts with no row selected.
-        If Form1.MOBValue < lstNames.Items.Count Then lstNames.SelectedIndex = Form1.MOBValue
+    Public Sub New()
+        Text = "Choose Object"
     End Sub
 
-    Private Sub btnOK_Click(sender As Object, e As EventArgs) Handles btnOK.Click
-        If lstNames.SelectedIndex < 0 Then Exit Sub
-        Form1.MOBValue = Convert.ToByte(lstNames.SelectedIndex)
-        DialogResult = DialogResult.OK
-    End Sub
+    Protected Overrides Function Names() As String()
+        If Form1.isClouds Then Return Form1.MOBNames.objNameC
+        Return Form1.MOBNames.objNameD
+    End Function
 End Class
