@@ -2,10 +2,6 @@ Imports XeenOutdoorMapEditor
 
 Public Class EditTests
 
-    Private Shared Function Map(f As Form1) As XeenData
-        Return f.xeenData(f.currentMap)
-    End Function
-
     <Fact>
     Public Sub PrevAndNextStepThroughTheOutdoorMapsAndWrapRound()
         Dim maps As String = ThreeMaps()

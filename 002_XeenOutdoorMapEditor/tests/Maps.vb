@@ -61,6 +61,11 @@ Friend Module Maps
         Return New DirectoryInfo(dir).GetFiles("MAZE*.DAT").Select(Function(fi) CInt(fi.Name.Substring(5, 3))).Where(Function(n) n <> 6).ToArray
     End Function
 
+    ''' <summary>The map the editor shows.</summary>
+    Public Function Map(f As Form1) As XeenData
+        Return f.xeenData(f.currentMap)
+    End Function
+
     Public Function Tile(f As Form1, index As Integer) As Label
         Return CType(f.pnlMapArea.Controls("MapL" & index), Label)
     End Function

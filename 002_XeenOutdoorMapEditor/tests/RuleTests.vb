@@ -3,10 +3,6 @@ Imports XeenOutdoorMapEditor
 ''' <summary>The file layouts and tile rules the editing jobs rest on.</summary>
 Public Class RuleTests
 
-    Private Shared Function Map(f As Form1) As XeenData
-        Return f.xeenData(f.currentMap)
-    End Function
-
     <Fact>
     Public Sub MobLoadsBothListsAndSaveDropsEntriesOfEmptySlots()
         Dim maps As String = Ui.NewFolder()

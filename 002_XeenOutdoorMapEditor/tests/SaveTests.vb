@@ -2,10 +2,6 @@ Imports XeenOutdoorMapEditor
 
 Public Class SaveTests
 
-    Private Shared Function Map(f As Form1) As XeenData
-        Return f.xeenData(f.currentMap)
-    End Function
-
     Private Shared Sub Paint(f As Form1, index As Integer)
         CType(f.grpTerrain.Controls("btnLL3"), Button).PerformClick()
         Mouse(Tile(f, index), MouseButtons.Left)

@@ -2,10 +2,6 @@ Imports XeenOutdoorMapEditor
 
 Public Class TextAndEventTests
 
-    Private Shared Function Map(f As Form1) As XeenData
-        Return f.xeenData(f.currentMap)
-    End Function
-
     Private Shared Function OneMap(Optional texts As String = "Nice" & ChrW(3) & "Melons" & vbNullChar & "Two" & vbNullChar) As String
         Dim maps As String = Ui.NewFolder()
         WriteMap(maps, 5, name:="Five")
