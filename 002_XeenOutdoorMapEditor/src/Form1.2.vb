@@ -137,6 +137,8 @@ Partial Public Class Form1
             If xeenData(newObj).existsMOB And xeenData(newObj).outdoorMap Then
                 ReDim xeenData(newObj).fMOB.monsters.lookup(15)
                 ReDim xeenData(newObj).fMOB.objects.lookup(15)
+                ReDim xeenData(newObj).fMOB.monsters.items(-1)
+                ReDim xeenData(newObj).fMOB.objects.items(-1)
 
                 For x = 0 To 15
                     xeenData(newObj).fMOB.monsters.lookup(x) = xeenData(newObj).fMOB.dataRaw(x + 16)

@@ -49,6 +49,28 @@ Public Class SaveTests
     End Sub
 
     <Fact>
+    Public Sub AMapSavedWithNoObjectsReopensAndTakesNewOnes()
+        Dim maps As String = Ui.NewFolder()
+        WriteMap(maps, 5)
+        Ui.Run(Sub()
+                   Dim f As Form1 = Open(maps)
+                   f.TabControl1.SelectedTab = f.TabPage_Objects
+                   f.btnClearObject.PerformClick()
+                   Mouse(Tile(f, 34), MouseButtons.Left)
+                   f.btnSave.PerformClick()
+
+                   f = Open(maps)
+                   Assert.Empty(Map(f).fMOB.objects.items)
+                   Assert.Equal(0, f.dgObjects.Rows.Count)
+                   Assert.Contains(Map(f).fMOB.monsters.items, Function(m) m.x = 1 AndAlso m.y = 1)
+                   f.TabControl1.SelectedTab = f.TabPage_Objects
+                   Mouse(f.TabPage_Objects.Controls("btnObj0"), MouseButtons.Left, "OnMouseUp")
+                   Mouse(Tile(f, 41), MouseButtons.Left)
+                   Assert.Contains(Map(f).fMOB.objects.items, Function(o) o.x = 9 AndAlso o.y = 2)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ClosingWithUnsavedChangesAsksFirst()
         Ui.Run(Sub()
                    Dim f As Form1 = Open(ThreeMaps())
