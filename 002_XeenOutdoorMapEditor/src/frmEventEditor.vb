@@ -381,7 +381,14 @@ Public Class frmEventEditor
         Return result
     End Function
 
-    Private Sub dgEvents_ColumnHeaderMouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgEvents.ColumnHeaderMouseDoubleClick
+    Private Sub dgEvents_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles dgEvents.MouseDoubleClick
+        ' A double-click on a column header arrives here: Mono raises no ColumnHeaderMouseDoubleClick
+        ' (Windows raises both, so only this one is handled).
+        Dim hit As DataGridView.HitTestInfo = dgEvents.HitTest(e.X, e.Y)
+        If hit.Type = DataGridViewHitTestType.ColumnHeader Then dgEvents_ColumnHeaderMouseDoubleClick(sender, New DataGridViewCellMouseEventArgs(hit.ColumnIndex, -1, e.X, e.Y, e))
+    End Sub
+
+    Private Sub dgEvents_ColumnHeaderMouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs)
         'if it's the facing column, let's update things
         Dim input As String
         Dim value As Integer

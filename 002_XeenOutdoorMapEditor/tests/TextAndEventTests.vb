@@ -81,7 +81,8 @@ Public Class TextAndEventTests
                                                      Assert.Equal({"8", "2", "0", "1", "255", "[??]"}, {0, 1, 2, 3, 4, 6}.Select(Function(c) CStr(ed.dgEvents.Rows(1).Cells(c).Value)))
                                                      Assert.Equal("GiveExtended", ed.dgEvents.Rows(0).Cells(6).Value)
                                                      Ui.Answer("=3")
-                                                     Raise(ed.dgEvents, "OnColumnHeaderMouseDoubleClick", New DataGridViewCellMouseEventArgs(2, -1, 0, 0, New MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0)))
+                                                     Dim header As Rectangle = ed.dgEvents.GetCellDisplayRectangle(2, -1, False)
+                                                     Raise(ed.dgEvents, "OnMouseDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, header.X + 5, header.Y + 5, 0))
                                                      ed.dgEvents.CurrentCell = ed.dgEvents.Rows(1).Cells(4)
                                                      Ui.Click(ed, "/\")
                                                      ed.cbAuto.Checked = True
