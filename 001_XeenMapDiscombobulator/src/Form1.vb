@@ -59,9 +59,9 @@ Public Class Form1
                 ' Drops the "x" prefix so that "mazex120.dat" parses as 120 and "maze0005.dat"
                 ' parses as 5.
                 fileName = fileName.Replace("x", "")
-                ' This assumes the remaining text is all digits. Any other MAZE*.DAT name reaches
-                ' Convert.ToInt32 as it stands.
-                mapNum = Convert.ToInt32(fileName)
+                ' A MAZE*.DAT name whose remaining text is not a map number, such as a renamed
+                ' copy, is skipped.
+                If Not UInt16.TryParse(fileName, mapNum) Then Continue For
                 If mapNum > maxMap Then maxMap = mapNum
             Next
         End If
@@ -444,7 +444,7 @@ Public Class Form1
             If IsNumeric(input) Then
 
                 Dim nbr As Double = Convert.ToDouble(input)
-                If nbr > 0 Then
+                If nbr > 0 And nbr < 1000 Then
                     Dim tmp As UInt32 = Math.Round(Int(nbr))
                     If tmp > 0 And tmp <= 999 Then
                         out = Convert.ToUInt16(tmp)

@@ -26,6 +26,7 @@ Public Class Form1Tests
         Dim maps As String = Ui.NewFolder(), work As String = Ui.NewFolder()
         File.WriteAllBytes(Path.Combine(maps, "MAZE0003.DAT"), {})
         File.WriteAllBytes(Path.Combine(maps, "MAZEX120.DAT"), {})
+        File.WriteAllBytes(Path.Combine(maps, "MAZE0200 - Copy.DAT"), {})
         File.WriteAllText(Path.Combine(work, "prevDir.txt"), maps)
         Ui.Run(Sub()
                    Dim f As Form1 = Start(work)
