@@ -23,10 +23,9 @@ Public Class frmHexConvert
             Exit Sub
         End If
 
-        ' Double to Int64 rounds half to even, so "2.5" becomes 2.
-        intTemp = CDbl(text)
-        If intTemp < 0 Then intTemp = 0
-        If intTemp > 9999 Then intTemp = 9999
+        ' Double to Int64 rounds half to even, so "2.5" becomes 2. The double is kept within 0 to
+        ' 9999 before it is converted, so no typed value overflows Int64.
+        intTemp = Math.Max(Math.Min(CDbl(text), 9999), 0)
         tbDecimal.Text = intTemp
         tbHex.Text = String.Format("{0:x}", intTemp)
         runningUpdate = False
@@ -55,6 +54,12 @@ Public Class frmHexConvert
             Exit Sub
         End Try
 
+        ' Values outside 0 to 9999 are clamped as on the decimal side, and the hex box then shows
+        ' the clamped value.
+        If intTemp < 0 Or intTemp > 9999 Then
+            intTemp = Math.Max(Math.Min(intTemp, 9999), 0)
+            tbHex.Text = String.Format("{0:x}", intTemp)
+        End If
         tbDecimal.Text = intTemp
         runningUpdate = False
 

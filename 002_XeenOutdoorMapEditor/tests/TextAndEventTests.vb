@@ -61,6 +61,8 @@ Public Class TextAndEventTests
                    Assert.Equal("ff", hex.tbHex.Text)
                    hex.tbHex.Text = "1F"
                    Assert.Equal("31", hex.tbDecimal.Text)
+                   hex.tbDecimal.Text = "99999999999999999999"
+                   Assert.Equal({"9999", "270f"}, {hex.tbDecimal.Text, hex.tbHex.Text})
                End Sub)
     End Sub
 
