@@ -76,7 +76,7 @@ Partial Public Class Form1
 
     Private Sub ProcessMapName()
         Dim x As UShort = 0
-        Dim y As UShort
+        Dim y As Integer
         Dim newMapName As String
 
         For x = 0 To xeenData.Length - 1

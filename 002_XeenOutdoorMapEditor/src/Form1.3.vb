@@ -13,7 +13,7 @@ Partial Public Class Form1
     Private Sub WriteATXT(ByVal mapNum As UShort)
         Dim fsm As FileStream
         Dim bw As BinaryWriter
-        Dim i As UShort
+        Dim i As Integer
         Dim x As UShort
         Dim y As UShort
 
@@ -39,7 +39,7 @@ Partial Public Class Form1
         For x = 0 To CType(xeenData(mapNum).fATXT.text.Length - 1, UShort)
             'read each char in each letter
             chars = xeenData(mapNum).fATXT.text(x)
-            For i = 0 To CType(chars.Length - 1, UShort)
+            For i = 0 To chars.Length - 1
                 ' Requiring i to be more than three places from the end keeps chars(i + 1) and
                 ' chars(i + 2) inside the array. An "&" in the last three places is copied as a
                 ' plain character.
@@ -105,7 +105,7 @@ Partial Public Class Form1
     Private Sub WriteTXT(ByVal mapNum As UShort)
         Dim fsm As FileStream
         Dim bw As BinaryWriter
-        Dim i As UShort
+        Dim i As Integer
         Dim c() As Char
 
         If xeenData(mapNum).existsTXT = False Then Exit Sub
@@ -116,14 +116,16 @@ Partial Public Class Form1
         fsm = New FileStream(xeenData(mapNum).fTXT.fileName, FileMode.Create)
         bw = New BinaryWriter(fsm)
 
-        For i = 0 To CType(c.Length - 1, UShort)
-            bw.Write(Convert.ToByte(Asc(c(i))))
-        Next i
+        Try
+            For i = 0 To c.Length - 1
+                bw.Write(Convert.ToByte(Asc(c(i))))
+            Next i
 
-        bw.Write(Byte.MinValue) 'this is here in case the terminator character is somewhere after the desired text.  This code is attempting to clean up the previously written text, if any.
-
-        bw.Close()
-        fsm.Close()
+            bw.Write(Byte.MinValue) 'this is here in case the terminator character is somewhere after the desired text.  This code is attempting to clean up the previously written text, if any.
+        Finally
+            bw.Close()
+            fsm.Close()
+        End Try
         bw = Nothing
         fsm = Nothing
     End Sub
@@ -170,6 +172,7 @@ Partial Public Class Form1
                     If tmpClr <> transparent Then highImageBase.SetPixel(x, y, tmpClr)
                 Next x
             Next y
+            highImageTop.Dispose()
         End If
 
         ' A high value of 0 means an empty top layer. Nonzero values index picsHigh, which holds
@@ -183,6 +186,7 @@ Partial Public Class Form1
                     If tmpClr <> transparent Then highImageBase.SetPixel(x, y, tmpClr)
                 Next x
             Next y
+            highImageTop.Dispose()
         End If
 
         xeenData(CType(mapNum, Integer)).fDAT.image(pos) = highImageBase

@@ -468,7 +468,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub dgEvents_CellClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgEvents.CellClick
-        If dgEvents.Columns(e.ColumnIndex).HeaderText.ToLower = "edit" Then
+        If e.ColumnIndex >= 0 AndAlso dgEvents.Columns(e.ColumnIndex).HeaderText.ToLower = "edit" Then
             MessageBox.Show("Edit Button!")
         End If
     End Sub

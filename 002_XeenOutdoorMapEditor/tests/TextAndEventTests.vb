@@ -23,10 +23,11 @@ Public Class TextAndEventTests
                    Assert.Equal("Modified", f.lblModified.Text)
                    f.dgText.Rows.RemoveAt(0)
                    Assert.Equal({"Deux", "Third&&7;"}, Map(f).fATXT.text)
+                   Type(f.dgText, 0, 1, "")
                    f.btnSave.PerformClick()
                    Assert.Equal("", f.lblModified.Text)
                End Sub)
-        Assert.Equal(Text.Encoding.ASCII.GetBytes("Deux" & vbNullChar & "Third" & ChrW(7) & vbNullChar), File.ReadAllBytes(Path.Combine(maps, "AAZE0005.TXT")))
+        Assert.Equal(Text.Encoding.ASCII.GetBytes(vbNullChar & "Third" & ChrW(7) & vbNullChar), File.ReadAllBytes(Path.Combine(maps, "AAZE0005.TXT")))
     End Sub
 
     <Fact>
@@ -165,8 +166,15 @@ Public Class TextAndEventTests
     <Fact>
     Public Sub TypingAMapNameChangesItAndSaveWritesIt()
         Dim maps As String = OneMap()
+        File.WriteAllBytes(Path.Combine(maps, "DARK0005.TXT"), {0})
         Ui.Run(Sub()
                    Dim f As Form1 = Open(maps)
+                   ' A map whose name is empty opens and saves with its name still empty.
+                   Assert.Equal("", f.tbMapName.Text)
+                   f.TabControl1.SelectedTab = f.TabPage_MapText
+                   Type(f.dgText, 0, 1, "Hi")
+                   f.btnSave.PerformClick()
+                   Assert.Equal(New Byte() {0}, File.ReadAllBytes(Path.Combine(maps, "DARK0005.TXT")))
                    f.tbMapName.Text = "Renamed"
                    Assert.Equal("Renamed", Map(f).fTXT.mapName)
                    Assert.Equal("Modified", f.lblModified.Text)
