@@ -16,7 +16,7 @@ Partial Class Form1
         Me.grpMM = New System.Windows.Forms.GroupBox()
         Me.grpLH = New System.Windows.Forms.GroupBox()
         Me.TabPage_Monsters = New System.Windows.Forms.TabPage()
-        Me.Button1 = New System.Windows.Forms.Button()
+        Me.btnClearMonster = New System.Windows.Forms.Button()
         Me.dgMonsters = New System.Windows.Forms.DataGridView()
         Me.Column8 = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.Column9 = New System.Windows.Forms.DataGridViewTextBoxColumn()
@@ -47,7 +47,7 @@ Partial Class Form1
         Me.Column1 = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.btnTextCodes = New System.Windows.Forms.Button()
         Me.TabPage_Events = New System.Windows.Forms.TabPage()
-        Me.Button2 = New System.Windows.Forms.Button()
+        Me.btnOpCodeSearch = New System.Windows.Forms.Button()
         Me.btnEventAdd = New System.Windows.Forms.Button()
         Me.btnEventClear = New System.Windows.Forms.Button()
         Me.Label1 = New System.Windows.Forms.Label()
@@ -215,7 +215,7 @@ Partial Class Form1
         '
         'TabPage_Monsters
         '
-        Me.TabPage_Monsters.Controls.Add(Me.Button1)
+        Me.TabPage_Monsters.Controls.Add(Me.btnClearMonster)
         Me.TabPage_Monsters.Controls.Add(Me.dgMonsters)
         Me.TabPage_Monsters.Location = New System.Drawing.Point(4, 22)
         Me.TabPage_Monsters.Name = "TabPage_Monsters"
@@ -224,14 +224,14 @@ Partial Class Form1
         Me.TabPage_Monsters.Text = "Monsters"
         Me.TabPage_Monsters.UseVisualStyleBackColor = True
         '
-        'Button1
+        'btnClearMonster
         '
-        Me.Button1.Location = New System.Drawing.Point(450, 130)
-        Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(95, 21)
-        Me.Button1.TabIndex = 5
-        Me.Button1.Text = "Clear Monster"
-        Me.Button1.UseVisualStyleBackColor = True
+        Me.btnClearMonster.Location = New System.Drawing.Point(450, 130)
+        Me.btnClearMonster.Name = "btnClearMonster"
+        Me.btnClearMonster.Size = New System.Drawing.Size(95, 21)
+        Me.btnClearMonster.TabIndex = 5
+        Me.btnClearMonster.Text = "Clear Monster"
+        Me.btnClearMonster.UseVisualStyleBackColor = True
         '
         'dgMonsters
         '
@@ -512,7 +512,7 @@ Partial Class Form1
         '
         'TabPage_Events
         '
-        Me.TabPage_Events.Controls.Add(Me.Button2)
+        Me.TabPage_Events.Controls.Add(Me.btnOpCodeSearch)
         Me.TabPage_Events.Controls.Add(Me.btnEventAdd)
         Me.TabPage_Events.Controls.Add(Me.btnEventClear)
         Me.TabPage_Events.Controls.Add(Me.Label1)
@@ -525,14 +525,14 @@ Partial Class Form1
         Me.TabPage_Events.Text = "Events"
         Me.TabPage_Events.UseVisualStyleBackColor = True
         '
-        'Button2
+        'btnOpCodeSearch
         '
-        Me.Button2.Location = New System.Drawing.Point(290, 315)
-        Me.Button2.Name = "Button2"
-        Me.Button2.Size = New System.Drawing.Size(93, 20)
-        Me.Button2.TabIndex = 5
-        Me.Button2.Text = "OpCode Search"
-        Me.Button2.UseVisualStyleBackColor = True
+        Me.btnOpCodeSearch.Location = New System.Drawing.Point(290, 315)
+        Me.btnOpCodeSearch.Name = "btnOpCodeSearch"
+        Me.btnOpCodeSearch.Size = New System.Drawing.Size(93, 20)
+        Me.btnOpCodeSearch.TabIndex = 5
+        Me.btnOpCodeSearch.Text = "OpCode Search"
+        Me.btnOpCodeSearch.UseVisualStyleBackColor = True
         '
         'btnEventAdd
         '

@@ -68,7 +68,7 @@ Partial Public Class Form1
         ' hasMonster must stay in step with the item list, because RemoveMonster exits early when
         ' the flag is False.
         xeenData(currentMap).fDAT.hasMonster(boxNumber) = True
-        If cbShowMonsters.Checked Then highlightLanding()
+        If cbShowMonsters.Checked Then highlightTiles()
 
         'fix datagrid
         Dim dgRow As Integer
@@ -124,7 +124,7 @@ Partial Public Class Form1
 
         DrawObjects(currentMap)
 
-        If cbShowObjects.Checked Then highlightLanding()
+        If cbShowObjects.Checked Then highlightTiles()
     End Sub
 
     Private Sub RemoveMonster(ByVal BoxNumber As Byte)
@@ -146,7 +146,7 @@ Partial Public Class Form1
         xeenData(currentMap).fDAT.hasMonster(BoxNumber) = False
         DrawMonsters(currentMap)
 
-        If cbShowMonsters.Checked Then highlightLanding()
+        If cbShowMonsters.Checked Then highlightTiles()
     End Sub
 
     Private Sub AddObject(ByVal boxNumber As Byte, ByVal objectNumber As Byte, ByVal facingByte As Byte)
@@ -188,7 +188,7 @@ Partial Public Class Form1
 
         xeenData(currentMap).fDAT.hasObject(boxNumber) = True
 
-        If cbShowObjects.Checked Then highlightLanding()
+        If cbShowObjects.Checked Then highlightTiles()
 
         'MM
         If chkAutoObjMM.Checked Then
@@ -395,7 +395,7 @@ Partial Public Class Form1
         End Select
     End Sub
 
-    Private Sub highlightLanding()
+    Private Sub highlightTiles()
         ' Colors are applied in order, so a later category wins. A tile with both a monster and a
         ' sleep flag shows DeepPink.
         highlightRemove()
@@ -476,22 +476,21 @@ Partial Public Class Form1
         Dim tmpBtn As Button = sender
         Dim lookupValue As Byte
         Dim MOBbyte As Byte
-        Dim notSecondMOB As Boolean = True
+        Dim isMonster As Boolean = True
         If tmpBtn.Name.StartsWith("btnMon") Then
             MOBbyte = Convert.ToByte(tmpBtn.Name.Replace("btnMon", ""))
             lookupValue = xeenData(currentMap).fMOB.monsters.lookup(MOBbyte)
         Else
             MOBbyte = Convert.ToByte(tmpBtn.Name.Replace("btnObj", ""))
             lookupValue = xeenData(currentMap).fMOB.objects.lookup(MOBbyte)
-            ' notSecondMOB is False for object buttons.
-            notSecondMOB = False
+            isMonster = False
         End If
 
         ' A right click changes which monster or object the template slot holds. A left click
         ' selects that slot for placing.
         If e.Button = Windows.Forms.MouseButtons.Right Then
             'change template
-            If notSecondMOB Then
+            If isMonster Then
                 ' MOBValue is set before the dialog and read back only after OK. Cancel leaves the
                 ' slot unchanged.
                 MOBValue = xeenData(currentMap).fMOB.monsters.lookup(MOBbyte)
@@ -517,7 +516,7 @@ Partial Public Class Form1
 
             'update lookup button only if the MOB is actually valid monster/object
             If lookupValue = 255 Then Exit Sub
-            If notSecondMOB = True Then
+            If isMonster = True Then
                 selectedCategory = 4
             Else
                 selectedCategory = 5
@@ -554,7 +553,7 @@ Partial Public Class Form1
     '================================================
     '   EVENTS: Monster Clear All
     '================================================
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub btnClearMonster_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClearMonster.Click
         ' Only the remove-monster mode is selected here. No monster is removed.
         selectedCategory = 4
         selectedValue = 255
@@ -635,7 +634,7 @@ Partial Public Class Form1
             '|, 1, 11
         Next
         Changed()
-        If cbShowSleep.Checked Then highlightLanding()
+        If cbShowSleep.Checked Then highlightTiles()
 
     End Sub
 
@@ -778,14 +777,14 @@ Partial Public Class Form1
             ' The map is marked changed whatever the dialog returned.
             Changed()
         End If
-        If cbShowEvents.Checked Then highlightLanding()
+        If cbShowEvents.Checked Then highlightTiles()
         DrawEvents(currentMap)
     End Sub
 
     '================================================
     ' EVENTS: OpCode Search
     '================================================
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+    Private Sub btnOpCodeSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOpCodeSearch.Click
         Dim mp As UInt16
         Dim ev As UInt16
         Dim mapList As String = ""

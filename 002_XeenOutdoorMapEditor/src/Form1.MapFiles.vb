@@ -3,7 +3,6 @@ Partial Public Class Form1
 
     Friend xeenData() As XeenData
 
-    Private a As Color
 
     Private Sub ProcessMapData()
 
@@ -129,20 +128,20 @@ Partial Public Class Form1
     Private Sub ProcessMOB()
         Dim x As UShort = 0
         Dim y As UShort
-        Dim newObj As UShort = 0
+        Dim mapNum As UShort = 0
         Dim tempX As Byte
         Dim tempY As Byte
 
-        For newObj = 0 To xeenData.Length - 1
-            If xeenData(newObj).existsMOB And xeenData(newObj).outdoorMap Then
-                ReDim xeenData(newObj).fMOB.monsters.lookup(15)
-                ReDim xeenData(newObj).fMOB.objects.lookup(15)
-                ReDim xeenData(newObj).fMOB.monsters.items(-1)
-                ReDim xeenData(newObj).fMOB.objects.items(-1)
+        For mapNum = 0 To xeenData.Length - 1
+            If xeenData(mapNum).existsMOB And xeenData(mapNum).outdoorMap Then
+                ReDim xeenData(mapNum).fMOB.monsters.lookup(15)
+                ReDim xeenData(mapNum).fMOB.objects.lookup(15)
+                ReDim xeenData(mapNum).fMOB.monsters.items(-1)
+                ReDim xeenData(mapNum).fMOB.objects.items(-1)
 
                 For x = 0 To 15
-                    xeenData(newObj).fMOB.monsters.lookup(x) = xeenData(newObj).fMOB.dataRaw(x + 16)
-                    xeenData(newObj).fMOB.objects.lookup(x) = xeenData(newObj).fMOB.dataRaw(x)
+                    xeenData(mapNum).fMOB.monsters.lookup(x) = xeenData(mapNum).fMOB.dataRaw(x + 16)
+                    xeenData(mapNum).fMOB.objects.lookup(x) = xeenData(mapNum).fMOB.dataRaw(x)
                 Next
 
                 y = 0
@@ -152,22 +151,22 @@ Partial Public Class Form1
                 x = 48 ' start of objects
                 ' Stopping below Length-5 keeps x+3 inside the array for EndOfMOBEntry and the
                 ' four reads below.
-                Do While x < xeenData(newObj).fMOB.dataRaw.Length - 5
-                    If EndOfMOBEntry(newObj, x) Then Exit Do
+                Do While x < xeenData(mapNum).fMOB.dataRaw.Length - 5
+                    If EndOfMOBEntry(mapNum, x) Then Exit Do
 
-                    ReDim Preserve xeenData(newObj).fMOB.objects.items(y)
+                    ReDim Preserve xeenData(mapNum).fMOB.objects.items(y)
                     ' Each entry is four bytes: x, y, id, facing.
-                    xeenData(newObj).fMOB.objects.items(y).x = xeenData(newObj).fMOB.dataRaw(x)
-                    xeenData(newObj).fMOB.objects.items(y).y = xeenData(newObj).fMOB.dataRaw(x + 1)
-                    xeenData(newObj).fMOB.objects.items(y).id = xeenData(newObj).fMOB.dataRaw(x + 2)
-                    xeenData(newObj).fMOB.objects.items(y).facing = xeenData(newObj).fMOB.dataRaw(x + 3)
+                    xeenData(mapNum).fMOB.objects.items(y).x = xeenData(mapNum).fMOB.dataRaw(x)
+                    xeenData(mapNum).fMOB.objects.items(y).y = xeenData(mapNum).fMOB.dataRaw(x + 1)
+                    xeenData(mapNum).fMOB.objects.items(y).id = xeenData(mapNum).fMOB.dataRaw(x + 2)
+                    xeenData(mapNum).fMOB.objects.items(y).facing = xeenData(mapNum).fMOB.dataRaw(x + 3)
 
-                    tempX = xeenData(newObj).fMOB.objects.items(y).x
-                    tempY = xeenData(newObj).fMOB.objects.items(y).y
+                    tempX = xeenData(mapNum).fMOB.objects.items(y).x
+                    tempY = xeenData(mapNum).fMOB.objects.items(y).y
                     ' The tile index is y*16+x, so x=3, y=2 gives 35. Coordinates of 16 or above
                     ' lie off the 16x16 grid and set no flag.
                     If tempY < 16 And tempX < 16 Then
-                        xeenData(newObj).fDAT.hasObject(((tempY * 16) + tempX)) = True
+                        xeenData(mapNum).fDAT.hasObject(((tempY * 16) + tempX)) = True
                     End If
 
                     y += 1
@@ -178,20 +177,20 @@ Partial Public Class Form1
                 ' Step over the FF FF FF FF that ended the object list.
                 x += 4 ' start of monsters
                 y = 0
-                Do While x < xeenData(newObj).fMOB.dataRaw.Length - 5
-                    If EndOfMOBEntry(newObj, x) Then Exit Do
+                Do While x < xeenData(mapNum).fMOB.dataRaw.Length - 5
+                    If EndOfMOBEntry(mapNum, x) Then Exit Do
 
-                    ReDim Preserve xeenData(newObj).fMOB.monsters.items(y)
-                    xeenData(newObj).fMOB.monsters.items(y).x = xeenData(newObj).fMOB.dataRaw(x)
-                    xeenData(newObj).fMOB.monsters.items(y).y = xeenData(newObj).fMOB.dataRaw(x + 1)
-                    xeenData(newObj).fMOB.monsters.items(y).id = xeenData(newObj).fMOB.dataRaw(x + 2)
+                    ReDim Preserve xeenData(mapNum).fMOB.monsters.items(y)
+                    xeenData(mapNum).fMOB.monsters.items(y).x = xeenData(mapNum).fMOB.dataRaw(x)
+                    xeenData(mapNum).fMOB.monsters.items(y).y = xeenData(mapNum).fMOB.dataRaw(x + 1)
+                    xeenData(mapNum).fMOB.monsters.items(y).id = xeenData(mapNum).fMOB.dataRaw(x + 2)
                     ' The fourth byte of a monster entry is not read.
-                    xeenData(newObj).fMOB.monsters.items(y).facing = byte0
+                    xeenData(mapNum).fMOB.monsters.items(y).facing = byte0
 
-                    tempX = xeenData(newObj).fMOB.monsters.items(y).x
-                    tempY = xeenData(newObj).fMOB.monsters.items(y).y
+                    tempX = xeenData(mapNum).fMOB.monsters.items(y).x
+                    tempY = xeenData(mapNum).fMOB.monsters.items(y).y
                     If tempY < 16 And tempX < 16 Then
-                        xeenData(newObj).fDAT.hasMonster(((tempY * 16) + tempX)) = True
+                        xeenData(mapNum).fDAT.hasMonster(((tempY * 16) + tempX)) = True
                     End If
 
                     y += 1
@@ -220,29 +219,29 @@ Partial Public Class Form1
         Dim x As UShort
         Dim y As UShort
         Dim z As UShort
-        Dim a As Byte
-        Dim newEvt As UShort
+        Dim lenByte As Byte
+        Dim bytePos As UShort
 
         For x = 0 To xeenData.Length - 1
             If xeenData(x).existsEVT And xeenData(x).outdoorMap Then
                 y = 0
-                newEvt = 0
-                Do While newEvt < xeenData(x).fEVT.dataRaw.Length
+                bytePos = 0
+                Do While bytePos < xeenData(x).fEVT.dataRaw.Length
 
-                    a = xeenData(x).fEVT.dataRaw(newEvt)
+                    lenByte = xeenData(x).fEVT.dataRaw(bytePos)
                     ReDim Preserve xeenData(x).fEVT.events(y)
 
-                    If a > 5 Then
+                    If lenByte > 5 Then
                         xeenData(x).fEVT.events(y).hasData = True
-                        ' The length byte a counts the bytes after itself: five header bytes, then
-                        ' a-5 data bytes, so one event spans a+1 bytes. For example, a=8 puts
+                        ' lenByte counts the bytes after itself: five header bytes, then lenByte-5
+                        ' data bytes, so one event spans lenByte+1 bytes. For example, 8 puts
                         ' three data bytes at +6..+8 and the next event at +9.
-                        ReDim Preserve xeenData(x).fEVT.events(y).data(a - 6)
-                        For z = 0 To a - 6
+                        ReDim Preserve xeenData(x).fEVT.events(y).data(lenByte - 6)
+                        For z = 0 To lenByte - 6
                             ' Data bytes that would lie past the end of dataRaw are reported and
                             ' left as 0.
-                            If newEvt + 6 + z < xeenData(x).fEVT.dataRaw.Length Then
-                                xeenData(x).fEVT.events(y).data(z) = xeenData(x).fEVT.dataRaw(newEvt + 6 + z)
+                            If bytePos + 6 + z < xeenData(x).fEVT.dataRaw.Length Then
+                                xeenData(x).fEVT.events(y).data(z) = xeenData(x).fEVT.dataRaw(bytePos + 6 + z)
                             Else
                                 WarningBox("ProcessEvent Error: Event is out of bounds of the given the data array -- this is usually an incorrect event 'length' byte")
                                 WarningBox("Map: " & CType(xeenData(x).mapNumber, UInteger))
@@ -253,11 +252,11 @@ Partial Public Class Form1
                     End If
 
                     With xeenData(x).fEVT
-                        .events(y).x = .dataRaw(newEvt + 1)
-                        .events(y).y = .dataRaw(newEvt + 2)
-                        .events(y).facing = .dataRaw(newEvt + 3)
-                        .events(y).line = .dataRaw(newEvt + 4)
-                        .events(y).opCode = .dataRaw(newEvt + 5)
+                        .events(y).x = .dataRaw(bytePos + 1)
+                        .events(y).y = .dataRaw(bytePos + 2)
+                        .events(y).facing = .dataRaw(bytePos + 3)
+                        .events(y).line = .dataRaw(bytePos + 4)
+                        .events(y).opCode = .dataRaw(bytePos + 5)
 
                         ' The same y*16+x index as for objects and monsters. Values above 255 lie
                         ' off the grid and set no flag.
@@ -269,8 +268,8 @@ Partial Public Class Form1
 
                     End With
 
-                    ' Skip the length byte plus the a bytes it counts.
-                    newEvt = newEvt + a + 1
+                    ' Skip the length byte plus the bytes it counts.
+                    bytePos = bytePos + lenByte + 1
                     y = y + 1
 
                 Loop

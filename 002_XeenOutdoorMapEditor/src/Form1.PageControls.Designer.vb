@@ -38,7 +38,7 @@ Partial Public Class Form1
     Friend WithEvents chkAutoObjMM As System.Windows.Forms.CheckBox
     Friend WithEvents btnRebuildMM As System.Windows.Forms.Button
     Friend WithEvents grpShow As System.Windows.Forms.GroupBox
-    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents btnClearMonster As System.Windows.Forms.Button
     Friend WithEvents btnClearObject As System.Windows.Forms.Button
     Friend WithEvents grpFlags As System.Windows.Forms.GroupBox
     Friend WithEvents grpFullMap As System.Windows.Forms.GroupBox
@@ -51,7 +51,7 @@ Partial Public Class Form1
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents btnEventAdd As System.Windows.Forms.Button
     Friend WithEvents btnEventClear As System.Windows.Forms.Button
-    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents btnOpCodeSearch As System.Windows.Forms.Button
     Friend WithEvents btnHex As System.Windows.Forms.Button
     Friend WithEvents grpFlags2 As System.Windows.Forms.GroupBox
     Friend WithEvents btnAutoEventRemove As System.Windows.Forms.Button

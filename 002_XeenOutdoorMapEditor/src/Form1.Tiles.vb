@@ -200,27 +200,27 @@ Partial Public Class Form1
     ''' into indexes, so the "MapL", "btnLL", "btnLH" and "btnHH" prefixes must match them.
     ''' </summary>
     Private Sub FormSetup()
-        Dim offsetX As Integer = 290
-        Dim offsetY As Integer = -20
+        Dim labelTop As Integer = 290
+        Dim labelLeft As Integer = -20
         Dim x As UShort
 
-        ' offsetX is the label's Top and offsetY its Left. Each new row of 16 moves 18 pixels up.
-        ' Tile 0 sits at bottom left (Top 272, Left 2) and tile 255 at top right (Top 2, Left
-        ' 332). A tile's index is row * 16 + column, with row 0 at the bottom.
+        ' Each new row of 16 moves 18 pixels up. Tile 0 sits at bottom left (Top 272, Left 2) and
+        ' tile 255 at top right (Top 2, Left 332). A tile's index is row * 16 + column, with row 0
+        ' at the bottom.
         For x = 0 To 255
             If x Mod 16 = 0 Then
-                offsetX -= 18
-                offsetY = -20
+                labelTop -= 18
+                labelLeft = -20
             End If
-            offsetY += 22
+            labelLeft += 22
 
             mapLabel(x) = New Label
             With mapLabel(x)
                 .Name = "MapL" & x
                 .Width = 22
                 .Height = 18
-                .Left = offsetY
-                .Top = offsetX
+                .Left = labelLeft
+                .Top = labelTop
                 .BorderStyle = BorderStyle.None
                 .ImageAlign = ContentAlignment.MiddleCenter
                 .BackColor = Me.BackColor
@@ -235,10 +235,10 @@ Partial Public Class Form1
 
         AddHandler btnSave.Click, AddressOf WriteFile
 
-        AddHandler cbShowEvents.CheckedChanged, AddressOf highlightLanding
-        AddHandler cbShowMonsters.CheckedChanged, AddressOf highlightLanding
-        AddHandler cbShowObjects.CheckedChanged, AddressOf highlightLanding
-        AddHandler cbShowSleep.CheckedChanged, AddressOf highlightLanding
+        AddHandler cbShowEvents.CheckedChanged, AddressOf highlightTiles
+        AddHandler cbShowMonsters.CheckedChanged, AddressOf highlightTiles
+        AddHandler cbShowObjects.CheckedChanged, AddressOf highlightTiles
+        AddHandler cbShowSleep.CheckedChanged, AddressOf highlightTiles
 
         AddHandler btnNoSleepFlag.Click, AddressOf btnNoSleep
         AddHandler btnNoSleepFlag_Remove.Click, AddressOf btnNoSleep
@@ -318,20 +318,20 @@ Partial Public Class Form1
         picsHigh(16) = My.Resources.L48     'bitmap is 28x24
         picsHigh(17) = My.Resources.L49     'bitmap is 28x24
 
-        Dim vOffset As Integer
-        Dim hOffset As Integer
+        Dim leftOffset As Integer
+        Dim topOffset As Integer
         Dim width As Integer = 28
         Dim height As Integer = 24
         Dim centerX As Integer
         Dim centerY As Integer
 
-        ' Eight 28-pixel buttons with 2-pixel gaps span 8 * 28 + 7 * 2 = 238 pixels, so vOffset
+        ' Eight 28-pixel buttons with 2-pixel gaps span 8 * 28 + 7 * 2 = 238 pixels, so leftOffset
         ' centres a row in the group box.
-        vOffset = CType(Math.Floor(CType(grpTerrain.Width - ((width * 8) + 14), Double) / 2), Integer)
-        hOffset = CType(Math.Floor(CType(grpTerrain.Height - ((height * 2) + 2), Double) / 2), Integer)
+        leftOffset = CType(Math.Floor(CType(grpTerrain.Width - ((width * 8) + 14), Double) / 2), Integer)
+        topOffset = CType(Math.Floor(CType(grpTerrain.Height - ((height * 2) + 2), Double) / 2), Integer)
 
-        centerX = vOffset
-        centerY = hOffset
+        centerX = leftOffset
+        centerY = topOffset
 
         centerY = 15
         For x = 0 To 15
@@ -350,7 +350,7 @@ Partial Public Class Form1
             centerX += width + 2
             If x = 7 Then
                 centerY += height + 2
-                centerX = vOffset
+                centerX = leftOffset
             End If
 
             AddHandler btnLL(x).Click, AddressOf Click_Terrain
@@ -361,11 +361,11 @@ Partial Public Class Form1
 
         grpLH.Height = grpTerrain.Height
         grpLH.Width = grpTerrain.Width
-        vOffset = CType(Math.Floor(CType(grpTerrain.Width - ((width * 8) + 14), Double) / 2), Integer)
-        hOffset = CType(Math.Floor(CType(grpTerrain.Height - ((height * 2) + 2), Double) / 2), Integer)
+        leftOffset = CType(Math.Floor(CType(grpTerrain.Width - ((width * 8) + 14), Double) / 2), Integer)
+        topOffset = CType(Math.Floor(CType(grpTerrain.Height - ((height * 2) + 2), Double) / 2), Integer)
 
-        centerX = vOffset
-        centerY = hOffset
+        centerX = leftOffset
+        centerY = topOffset
 
         centerY = 15
         For x = 0 To 15
@@ -384,7 +384,7 @@ Partial Public Class Form1
             centerX += width + 2
             If x = 7 Then
                 centerY += height + 2
-                centerX = vOffset
+                centerX = leftOffset
             End If
 
             AddHandler btnLH(x).Click, AddressOf Click_Terrain
@@ -394,11 +394,11 @@ Partial Public Class Form1
         grpMM.Width = grpTerrain.Width
         ' The high palette holds nine buttons per row, wrapping after x = 8, so it is centred on a
         ' nine-button width.
-        vOffset = CType(Math.Floor(CType(grpTerrain.Width - ((width * 9) + 14), Double) / 2), Integer)
-        hOffset = CType(Math.Floor(CType(grpTerrain.Height - ((height * 2) + 2), Double) / 2), Integer)
+        leftOffset = CType(Math.Floor(CType(grpTerrain.Width - ((width * 9) + 14), Double) / 2), Integer)
+        topOffset = CType(Math.Floor(CType(grpTerrain.Height - ((height * 2) + 2), Double) / 2), Integer)
 
-        centerX = vOffset
-        centerY = hOffset
+        centerX = leftOffset
+        centerY = topOffset
 
         centerY = 15
         For x = 0 To 17
@@ -417,7 +417,7 @@ Partial Public Class Form1
             centerX += width + 2
             If x = 8 Then
                 centerY += height + 2
-                centerX = vOffset
+                centerX = leftOffset
             End If
 
             AddHandler btnH(x).Click, AddressOf Click_Terrain
@@ -654,7 +654,7 @@ Partial Public Class Form1
         End If
 
         If cbShowSleep.Checked = True Then
-            highlightLanding()
+            highlightTiles()
         End If
     End Sub
 

@@ -64,7 +64,7 @@ Partial Public Class Form1
             tbMapName.Enabled = False
         End If
 
-        DrawotherMaps()
+        DrawOtherMaps()
         ' There are 256 tiles, one for each cell of the 16 by 16 map.
         For x = 0 To 255
             mapLabel(x).Image = xeenData(mapNum).fDAT.image(x)
@@ -94,7 +94,7 @@ Partial Public Class Form1
             UpdateChanged(mapNum)
 
         End If
-        highlightLanding()
+        highlightTiles()
         runningUpdate = False
     End Sub
 
@@ -102,7 +102,7 @@ Partial Public Class Form1
     ''' Also reads currentMap and not the map passed to DrawMap, so currentMap must be set before
     ''' DrawMap is called.
     ''' </summary>
-    Private Sub DrawotherMaps()
+    Private Sub DrawOtherMaps()
         Dim strC As String = ""
         ' Each neighbour is a 2-byte little-endian map number, in the order N, E, S, W from 0x302.
         ' For example, bytes 2C 01 at 0x302 give N:300.
@@ -290,7 +290,7 @@ Partial Public Class Form1
             End If
         Next
 
-        highlightLanding()
+        highlightTiles()
     End Sub
 
     Private Sub UpdateFlags(ByVal sender As System.Object, ByVal e As System.EventArgs)

@@ -98,7 +98,7 @@ Public Class EditTests
                    Assert.Equal(4, f.dgMonsters.Rows.Count)
                    Assert.Equal("Goblin (23)", f.dgMonsters.Rows(3).Cells(2).Value)
 
-                   f.Button1.PerformClick()
+                   f.btnClearMonster.PerformClick()
                    Mouse(Tile(f, 40), MouseButtons.Left)
                    Assert.Single(Map(f).fMOB.monsters.items)
                    Assert.False(Map(f).fDAT.hasMonster(40))

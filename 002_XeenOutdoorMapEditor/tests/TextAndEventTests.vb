@@ -125,7 +125,7 @@ Public Class TextAndEventTests
                    Assert.Equal(New Byte() {44, 1, 4}, Map(f).fEVT.events(0).data)
 
                    Ui.Answer("=9", "OK")
-                   f.Button2.PerformClick()
+                   f.btnOpCodeSearch.PerformClick()
                    Assert.Equal("OpCode 9: Map 5 2,2" & vbNewLine, Ui.Seen.Last)
 
                    f.btnEventClear.PerformClick()
