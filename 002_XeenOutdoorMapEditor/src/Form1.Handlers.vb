@@ -292,7 +292,7 @@ Partial Public Class Form1
         ' xBtn is UInt16 because a Byte loop to 255 would overflow on its last increment. Every
         ' tile is redrawn because any tile using this lookup slot now shows a different image.
         For xBtn = 0 To 255
-            OverlayImage(currentMap, CByte(xBtn))
+            OverlayImage(currentMap, xBtn)
         Next
 
         DrawMap(currentMap, True)
@@ -307,7 +307,7 @@ Partial Public Class Form1
         xeenData(currentMap).fDAT.LHLookup(valuePos) = Convert.ToByte(Convert.ToInt16(e.ClickedItem.Name.Replace("ToolStripMenuItem", "")) - 17)
         btnLH(valuePos).Image = picsLH(xeenData(currentMap).fDAT.LHLookup(valuePos))
         For xBtn = 0 To 255
-            OverlayImage(currentMap, CByte(xBtn))
+            OverlayImage(currentMap, xBtn)
         Next
 
         DrawMap(currentMap, True)
@@ -327,7 +327,7 @@ Partial Public Class Form1
         xeenData(currentMap).fDAT.LHLookup(valuePos) = replacementLH
         btnLH(valuePos).Image = picsLH(xeenData(currentMap).fDAT.LHLookup(valuePos))
         For xBtn = 0 To 255
-            OverlayImage(currentMap, CByte(xBtn))
+            OverlayImage(currentMap, xBtn)
         Next
 
         DrawMap(currentMap, True)
@@ -810,7 +810,7 @@ Partial Public Class Form1
                 If xeenData(mp).existsEVT = True Then
                     For ev = 0 To xeenData(mp).fEVT.events.Length - 1
                         If xeenData(mp).fEVT.events(ev).opCode = OpCodeFind Then
-                            mapList &= "Map " & CUInt(xeenData(mp).mapNumber) & " "
+                            mapList &= "Map " & xeenData(mp).mapNumber & " "
                             mapList &= xeenData(mp).fEVT.events(ev).x & "," & xeenData(mp).fEVT.events(ev).y
                             mapList &= vbNewLine
                         End If

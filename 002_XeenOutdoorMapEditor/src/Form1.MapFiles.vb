@@ -244,7 +244,7 @@ Partial Public Class Form1
                                 xeenData(x).fEVT.events(y).data(z) = xeenData(x).fEVT.dataRaw(bytePos + 6 + z)
                             Else
                                 WarningBox("ProcessEvent Error: Event is out of bounds of the given the data array -- this is usually an incorrect event 'length' byte")
-                                WarningBox("Map: " & CType(xeenData(x).mapNumber, UInteger))
+                                WarningBox("Map: " & xeenData(x).mapNumber)
                             End If
                         Next
                     Else
@@ -260,10 +260,10 @@ Partial Public Class Form1
 
                         ' The same y*16+x index as for objects and monsters. Values above 255 lie
                         ' off the grid and set no flag.
-                        Dim tempNum As UShort = CType(.events(y).y * 16, UShort)
-                        tempNum = CType(tempNum + .events(y).x, UShort)
+                        Dim tempNum As UShort = .events(y).y * 16
+                        tempNum += .events(y).x
                         If tempNum <= 255 Then
-                            xeenData(x).fDAT.hasEvent(Convert.ToByte(tempNum)) = True
+                            xeenData(x).fDAT.hasEvent(tempNum) = True
                         End If
 
                     End With
@@ -319,7 +319,7 @@ Partial Public Class Form1
         Dim num As UInteger
 
         For ctr = sig To 0 Step -1
-            num = CType(2 ^ ctr, UInteger)
+            num = 2 ^ ctr
             If pos = ctr Then
                 If input >= num Then
                     output = True
@@ -327,7 +327,7 @@ Partial Public Class Form1
                 End If
             Else
                 If input >= num Then
-                    input -= CType(num, Byte)
+                    input -= num
                 End If
             End If
         Next
@@ -550,7 +550,7 @@ Partial Public Class Form1
         'unknown
         For ctr = 0 To 15
             ' Bytes 32-47 are always written as 255.
-            bwriter.Write(CType(255, Byte))
+            bwriter.Write(byte255)
         Next
 
         If xeenData(mapNum).fMOB.objects.items.Length = 0 Then
@@ -574,7 +574,7 @@ Partial Public Class Form1
         'pad
 skipObjects:
         For ctr = 0 To 3
-            bwriter.Write(CType(255, Byte))
+            bwriter.Write(byte255)
         Next
 
         If xeenData(mapNum).fMOB.monsters.items.Length = 0 Then
@@ -589,7 +589,7 @@ skipObjects:
                 bwriter.Write(xeenData(mapNum).fMOB.monsters.items(ctr).y)
                 bwriter.Write(xeenData(mapNum).fMOB.monsters.items(ctr).id)
                 ' The monster fourth byte is always written as 0.
-                bwriter.Write(CType(0, Byte))
+                bwriter.Write(byte0)
             End If
         Next
 
@@ -598,13 +598,13 @@ skipMonsters:
         ' This ends the monster list. ProcessMOB stops at this terminator, so it does not read the
         ' bytes that follow.
         For ctr = 0 To 3
-            bwriter.Write(CType(255, Byte))
+            bwriter.Write(byte255)
         Next
         For ctr = 0 To 3
-            bwriter.Write(CType(0, Byte))
+            bwriter.Write(byte0)
         Next
         For ctr = 0 To 3
-            bwriter.Write(CType(255, Byte))
+            bwriter.Write(byte255)
         Next
 
         bwriter.Close()
@@ -656,7 +656,7 @@ skipMonsters:
             Catch ex As Exception
                 err += "The Map Editor goblin found a problem with some ATXT (text) data. Are you mising a ';' or possible have too large of a Control Character value?"
                 err += ControlChars.NewLine & ControlChars.NewLine
-                err += "The goblin is reporting zero-based entries of map " & CType(xeenData(posMap).mapNumber, UInteger) & " (" & posMap & ") and text " & posEntry
+                err += "The goblin is reporting zero-based entries of map " & xeenData(posMap).mapNumber & " (" & posMap & ") and text " & posEntry
                 err += ControlChars.NewLine
                 err += "Goblin will attempt to convert your nonsense string into something useable."
                 err += ControlChars.NewLine & ControlChars.NewLine

@@ -36,7 +36,7 @@ Partial Public Class Form1
 
         ' modifier counts bytes across all lines, so dataRaw is one running buffer that is not
         ' reset per line.
-        For x = 0 To CType(xeenData(mapNum).fATXT.text.Length - 1, UShort)
+        For x = 0 To xeenData(mapNum).fATXT.text.Length - 1
             'read each char in each letter
             chars = xeenData(mapNum).fATXT.text(x)
             For i = 0 To chars.Length - 1
@@ -46,7 +46,7 @@ Partial Public Class Form1
                 If i < (chars.Length - 3) And chars(i) = "&" Then
                     If chars(i + 1) = "&" And IsNumeric(chars(i + 2)) And ReturnSemiColon(chars, i) <> 0 Then
                         'get the first three numbers and create a new byte for it.
-                        newByte = StringToByte(chars, CType(i + 2, UShort), mapNum, x)
+                        newByte = StringToByte(chars, i + 2, mapNum, x)
                         ' dataRaw grows by one element per byte stored, so its length equals
                         ' modifier after each step.
                         ReDim Preserve xeenData(mapNum).fATXT.dataRaw(modifier)
@@ -61,24 +61,24 @@ Partial Public Class Form1
                             ' digits and the ";" produce no bytes of their own.
                             i = ReturnSemiColon(chars, i)
                         End If
-                        modifier += CType(1, UShort)
+                        modifier += 1
                     Else
                         ReDim Preserve xeenData(mapNum).fATXT.dataRaw(modifier)
                         ' Convert.ToByte throws if Asc gives a value outside 0 to 255, so every
                         ' character must have a single-byte code.
                         xeenData(mapNum).fATXT.dataRaw(modifier) = Convert.ToByte(Asc(chars(i)))
-                        modifier += CType(1, UShort)
+                        modifier += 1
                     End If
                 Else
                     ReDim Preserve xeenData(mapNum).fATXT.dataRaw(modifier)
                     xeenData(mapNum).fATXT.dataRaw(modifier) = Convert.ToByte(Asc(chars(i)))
-                    modifier += CType(1, UShort)
+                    modifier += 1
                 End If
             Next i
             ' A 0 byte ends each line in the file.
             ReDim Preserve xeenData(mapNum).fATXT.dataRaw(modifier)
             xeenData(mapNum).fATXT.dataRaw(modifier) = Byte.MinValue
-            modifier += CType(1, UShort)
+            modifier += 1
         Next x
 
         ' FileMode.Create truncates an existing file, so the bytes written below make up the whole
@@ -87,9 +87,9 @@ Partial Public Class Form1
         bw = New BinaryWriter(fsm)
 
         modifier = 0
-        For y = 0 To CType(xeenData(mapNum).fATXT.dataRaw.Length - 1, UShort)
+        For y = 0 To xeenData(mapNum).fATXT.dataRaw.Length - 1
             bw.Write(xeenData(mapNum).fATXT.dataRaw(modifier))
-            modifier += CType(1, UShort)
+            modifier += 1
         Next y
 
         bw.Close()
@@ -110,7 +110,7 @@ Partial Public Class Form1
 
         If xeenData(mapNum).existsTXT = False Then Exit Sub
 
-        c = CType(xeenData(mapNum).fTXT.mapName, Char())
+        c = xeenData(mapNum).fTXT.mapName
 
         ' FileMode.Create truncates any previous contents before the name is written.
         fsm = New FileStream(xeenData(mapNum).fTXT.fileName, FileMode.Create)
@@ -149,12 +149,12 @@ Partial Public Class Form1
         Dim highImageTop As Bitmap
         Dim highTerrainTop As Byte
 
-        lowTerrain = xeenData(CType(mapNum, Integer)).fDAT.LL(pos)
-        highMiddle = xeenData(CType(mapNum, Integer)).fDAT.LH(pos)
+        lowTerrain = xeenData(mapNum).fDAT.LL(pos)
+        highMiddle = xeenData(mapNum).fDAT.LH(pos)
         ' The base is a new Bitmap copy, so SetPixel changes only this tile's image and never the
         ' shared picsLL picture.
-        highImageBase = New Bitmap(picsLL(xeenData(CType(mapNum, Integer)).fDAT.LLLookup(lowTerrain)))
-        highTerrainTop = xeenData(CType(mapNum, Integer)).fDAT.LHLookup(highMiddle)
+        highImageBase = New Bitmap(picsLL(xeenData(mapNum).fDAT.LLLookup(lowTerrain)))
+        highTerrainTop = xeenData(mapNum).fDAT.LHLookup(highMiddle)
         ' And binds tighter than Or. An LH picture of 0 is never drawn, and &HF is drawn only when
         ' isClouds is set, taken from picsLHc. For example, &HF with isClouds False leaves the LL
         ' picture bare.
@@ -177,7 +177,7 @@ Partial Public Class Form1
 
         ' A high value of 0 means an empty top layer. Nonzero values index picsHigh, which holds
         ' 18 pictures.
-        highTerrainTop = xeenData(CType(mapNum, Integer)).fDAT.high(pos)
+        highTerrainTop = xeenData(mapNum).fDAT.high(pos)
         If highTerrainTop <> 0 Then
             highImageTop = New Bitmap(picsHigh(highTerrainTop))
             For y As Integer = 0 To highImageTop.Height - 1
@@ -189,7 +189,7 @@ Partial Public Class Form1
             highImageTop.Dispose()
         End If
 
-        xeenData(CType(mapNum, Integer)).fDAT.image(pos) = highImageBase
+        xeenData(mapNum).fDAT.image(pos) = highImageBase
         highImageBase = Nothing
         highImageTop = Nothing
     End Sub
@@ -327,8 +327,8 @@ Partial Public Class Form1
 
         ' Eight 28-pixel buttons with 2-pixel gaps span 8 * 28 + 7 * 2 = 238 pixels, so leftOffset
         ' centres a row in the group box.
-        leftOffset = CType(Math.Floor(CType(grpTerrain.Width - ((width * 8) + 14), Double) / 2), Integer)
-        topOffset = CType(Math.Floor(CType(grpTerrain.Height - ((height * 2) + 2), Double) / 2), Integer)
+        leftOffset = Math.Floor((grpTerrain.Width - ((width * 8) + 14)) / 2)
+        topOffset = Math.Floor((grpTerrain.Height - ((height * 2) + 2)) / 2)
 
         centerX = leftOffset
         centerY = topOffset
@@ -361,8 +361,8 @@ Partial Public Class Form1
 
         grpLH.Height = grpTerrain.Height
         grpLH.Width = grpTerrain.Width
-        leftOffset = CType(Math.Floor(CType(grpTerrain.Width - ((width * 8) + 14), Double) / 2), Integer)
-        topOffset = CType(Math.Floor(CType(grpTerrain.Height - ((height * 2) + 2), Double) / 2), Integer)
+        leftOffset = Math.Floor((grpTerrain.Width - ((width * 8) + 14)) / 2)
+        topOffset = Math.Floor((grpTerrain.Height - ((height * 2) + 2)) / 2)
 
         centerX = leftOffset
         centerY = topOffset
@@ -394,8 +394,8 @@ Partial Public Class Form1
         grpMM.Width = grpTerrain.Width
         ' The high palette holds nine buttons per row, wrapping after x = 8, so it is centred on a
         ' nine-button width.
-        leftOffset = CType(Math.Floor(CType(grpTerrain.Width - ((width * 9) + 14), Double) / 2), Integer)
-        topOffset = CType(Math.Floor(CType(grpTerrain.Height - ((height * 2) + 2), Double) / 2), Integer)
+        leftOffset = Math.Floor((grpTerrain.Width - ((width * 9) + 14)) / 2)
+        topOffset = Math.Floor((grpTerrain.Height - ((height * 2) + 2)) / 2)
 
         centerX = leftOffset
         centerY = topOffset
@@ -426,7 +426,7 @@ Partial Public Class Form1
         centerY = 10
         ' Four 100-pixel buttons with 20-pixel gaps take 4 * 100 + 3 * 20 = 460 pixels, which
         ' centres each row of four.
-        centerX = CType((TabPage_Monsters.Width - 460) / 2, Integer)
+        centerX = (TabPage_Monsters.Width - 460) / 2
 
         For x = 0 To 15
             btnMonsters(x) = New Button
@@ -447,7 +447,7 @@ Partial Public Class Form1
         Next x
 
         centerY = 10
-        centerX = CType((TabPage_Monsters.Width - 460) / 2, Integer)
+        centerX = (TabPage_Monsters.Width - 460) / 2
 
         For x = 0 To 15
             btnObjects(x) = New Button
@@ -470,7 +470,7 @@ Partial Public Class Form1
         centerY = 15
         ' Four 115-pixel boxes with 10-pixel gaps take 490 pixels. The last row holds three boxes,
         ' 3 * 115 + 2 * 10 = 365 pixels, which is why it is centred differently after x = 7.
-        centerX = CType((grpFullMap.Width - 490) / 2, Integer)
+        centerX = (grpFullMap.Width - 490) / 2
 
         For x = 0 To 10
             cbFullMapFlags(x) = New CheckBox
@@ -485,10 +485,10 @@ Partial Public Class Form1
             grpFullMap.Controls.Add(cbFullMapFlags(x))
             centerX += cbFullMapFlags(x).Width + 10
             If x = 3 Then
-                centerX = CType((grpFullMap.Width - 490) / 2, Integer)
+                centerX = (grpFullMap.Width - 490) / 2
                 centerY += cbFullMapFlags(x).Height + 5
             ElseIf x = 7 Then
-                centerX = CType((grpFullMap.Width - 365) / 2, Integer)
+                centerX = (grpFullMap.Width - 365) / 2
                 centerY += cbFullMapFlags(x).Height + 5
             End If
 
@@ -563,15 +563,15 @@ Partial Public Class Form1
             If selectedCategory < 1 Then Exit Sub
             Select Case selectedCategory
                 Case 1  'LL
-                    xeenData(currentMap).fDAT.LL(pos) = CType(selectedValue, Byte)
+                    xeenData(currentMap).fDAT.LL(pos) = selectedValue
                 Case 2  'LH
-                    xeenData(currentMap).fDAT.LH(pos) = CType(selectedValue, Byte)
+                    xeenData(currentMap).fDAT.LH(pos) = selectedValue
                 Case 3  'High
-                    xeenData(currentMap).fDAT.high(pos) = CType(selectedValue, Byte)
+                    xeenData(currentMap).fDAT.high(pos) = selectedValue
                 Case 4  'Monster
-                    AddMonster(pos, CType(selectedValue, Byte))
+                    AddMonster(pos, selectedValue)
                 Case 5  'Object
-                    AddObject(pos, (CType(selectedValue, Byte)), CType(cbDirection.SelectedIndex, Byte))
+                    AddObject(pos, selectedValue, cbDirection.SelectedIndex)
                 Case 6  'No Sleep
                     AddNoSleep(pos, selectedValue)
                 Case 7   'Event
@@ -586,7 +586,7 @@ Partial Public Class Form1
 
             ' Every left click recomposes the tile, even for monster, event and flag edits, so the
             ' label picture stays in step with the layer data.
-            OverlayImage(CType(currentMap, UInteger), pos)
+            OverlayImage(currentMap, pos)
             mapLabel(pos).Image = xeenData(currentMap).fDAT.image(pos)
             Changed()
         End If
@@ -605,7 +605,7 @@ Partial Public Class Form1
             If BitLookup(xeenData(currentMap).fDAT.exH(boxNumber), 0) = True Then
                 ' Subtracting 1 only when bit 0 is set, and adding only when it is clear, changes
                 ' that bit alone with no borrow or carry into the others.
-                xeenData(currentMap).fDAT.exH(boxNumber) -= CType(1, Byte)
+                xeenData(currentMap).fDAT.exH(boxNumber) -= 1
             End If
             DrawEvents(currentMap)
             Exit Sub
@@ -617,7 +617,7 @@ Partial Public Class Form1
         End If
 
         If BitLookup(xeenData(currentMap).fDAT.exH(boxNumber), 0) = False Then
-            xeenData(currentMap).fDAT.exH(boxNumber) += CType(1, Byte)
+            xeenData(currentMap).fDAT.exH(boxNumber) += 1
         End If
 
         'now to draw it
@@ -637,7 +637,7 @@ Partial Public Class Form1
                 xeenData(currentMap).fDAT.hasNoSleep(boxNumber) = True
                 If BitLookup(xeenData(currentMap).fDAT.exH(boxNumber), 2) = False Then
                     ' Adding 4 only when bit 2 is clear cannot carry into bit 3.
-                    xeenData(currentMap).fDAT.exH(boxNumber) += CType(4, Byte)
+                    xeenData(currentMap).fDAT.exH(boxNumber) += 4
                 End If
             End If
         End If
@@ -648,7 +648,7 @@ Partial Public Class Form1
             Else
                 xeenData(currentMap).fDAT.hasNoSleep(boxNumber) = False
                 If BitLookup(xeenData(currentMap).fDAT.exH(boxNumber), 2) = True Then
-                    xeenData(currentMap).fDAT.exH(boxNumber) -= CType(4, Byte)
+                    xeenData(currentMap).fDAT.exH(boxNumber) -= 4
                 End If
             End If
         End If
@@ -668,18 +668,18 @@ Partial Public Class Form1
         Dim x As Byte
         Dim y As Byte
 
-        For i = 0 To CType(xeenData(currentMap).fDAT.high.Length - 1, UShort)
+        For i = 0 To xeenData(currentMap).fDAT.high.Length - 1
             xeenData(currentMap).fDAT.high(i) = Byte.MinValue
             ' Each cleared tile is recomposed at once, so no stale top picture survives.
-            OverlayImage(CType(currentMap, UInteger), CType(i, Byte))
+            OverlayImage(currentMap, i)
         Next i
 
-        For i = 0 To CType(xeenData(currentMap).fMOB.objects.items.Length - 1, UShort)
+        For i = 0 To xeenData(currentMap).fMOB.objects.items.Length - 1
             x = xeenData(currentMap).fMOB.objects.items(i).x
             y = xeenData(currentMap).fMOB.objects.items(i).y
             ' Objects outside the 16x16 grid are skipped.
             If x < 16 And y < 16 Then
-                mmID = CType((y * 16) + x, UShort)
+                mmID = (y * 16) + x
                 ' An object's id passes through objects.lookup and then the cloud or non-cloud
                 ' table to give the high-layer picture. A later object on the same tile overwrites
                 ' an earlier one.
@@ -688,7 +688,7 @@ Partial Public Class Form1
                 Else
                     xeenData(currentMap).fDAT.high(mmID) = MOBNames.objLookD(xeenData(currentMap).fMOB.objects.lookup(xeenData(currentMap).fMOB.objects.items(i).id))
                 End If
-                OverlayImage(CType(currentMap, UInteger), CType(mmID, Byte))
+                OverlayImage(currentMap, mmID)
             End If
         Next i
 

@@ -25,7 +25,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' byte255 is the unused-slot marker in the monster lookup.
     ''' </summary>
-    Dim byte0 As Byte = Convert.ToByte(0), byte255 As Byte = Convert.ToByte(255)
+    Dim byte0 As Byte = 0, byte255 As Byte = 255
     Friend toolStripNames(15) As String
     ''' <summary>
     ''' These indexes match cbFullMapFlags. Flags 0 to 7 are bits 0 to 7 of byte 779, flags 8 and 9
@@ -191,7 +191,7 @@ Partial Public Class Form1
         Dim objNum As Byte
         For x As Integer = 0 To 15
             objNum = xeenData(mapnum).fMOB.objects.lookup(x)
-            If objNum = 255 Then
+            If objNum = byte255 Then
                 btnObjects(x).Text = "(none)"
             Else
                 If isClouds = True Then
@@ -360,9 +360,9 @@ Partial Public Class Form1
     Private Sub PrevDirRead()
         ' The file is found relative to the current working directory. Only its first line is
         ' read, and a missing folder is ignored.
-        If File.Exists("prevDirOME.dat") Then
+        If File.Exists(Consts.prevDirFile) Then
             Try
-                Dim fs As New FileStream("prevDirOME.dat", FileMode.Open)
+                Dim fs As New FileStream(Consts.prevDirFile, FileMode.Open)
                 Dim br As New StreamReader(fs)
                 Dim strC As String
                 strC = br.ReadLine
@@ -381,9 +381,9 @@ Partial Public Class Form1
     Private Sub PrevDirWrite(ByVal dir As String)
         ' Errors are ignored so that failing to remember the folder never stops loading.
         Try
-            If File.Exists("prevDirOME.dat") Then File.Delete("prevDirOME.dat")
+            If File.Exists(Consts.prevDirFile) Then File.Delete(Consts.prevDirFile)
 
-            Dim fs As New FileStream("prevDirOME.dat", FileMode.Create)
+            Dim fs As New FileStream(Consts.prevDirFile, FileMode.Create)
             Dim bw As New StreamWriter(fs)
 
             bw.Write(dir)
