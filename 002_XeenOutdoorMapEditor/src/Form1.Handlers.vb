@@ -366,7 +366,7 @@ Partial Public Class Form1
         End If
 
         Select Case selectedCategory
-            Case 4
+            Case Consts.category4Monster
                 ' Values below 16 index the 16 template buttons. 255 means remove.
                 If selectedValue < 16 Then
                     lblValue.Text = btnMonsters(selectedValue).Text & " (" & CStr(selectedValue) & ")"
@@ -375,7 +375,7 @@ Partial Public Class Form1
                 Else
                     lblValue.Text = "?? Error ??"
                 End If
-            Case 5
+            Case Consts.category5Object
                 If selectedValue < 16 Then
                     lblValue.Text = btnObjects(selectedValue).Text & " (" & CStr(selectedValue) & ")"
                 ElseIf selectedValue = 255 Then
@@ -383,13 +383,13 @@ Partial Public Class Form1
                 Else
                     lblValue.Text = "?? Error ??"
                 End If
-            Case 6
+            Case Consts.category6NoSleep
                 If selectedValue = 0 Then lblValue.Text = "Add Sleep Restriction"
                 If selectedValue = 255 Then lblValue.Text = "Remove Sleep Restriction"
-            Case 7
+            Case Consts.category7Event
                 If selectedValue = 0 Then lblValue.Text = "Add Event"
                 If selectedValue = 255 Then lblValue.Text = "Remove Event"
-            Case 8
+            Case Consts.category8AutoEvent
                 If selectedValue = 0 Then lblValue.Text = "Add Auto Event"
                 If selectedValue = 255 Then lblValue.Text = "Remove Auto Event"
         End Select
@@ -517,9 +517,9 @@ Partial Public Class Form1
             'update lookup button only if the MOB is actually valid monster/object
             If lookupValue = 255 Then Exit Sub
             If isMonster = True Then
-                selectedCategory = 4
+                selectedCategory = Consts.category4Monster
             Else
-                selectedCategory = 5
+                selectedCategory = Consts.category5Object
             End If
             selectedValue = MOBbyte
             UpdateSelectedCategory()
@@ -555,7 +555,7 @@ Partial Public Class Form1
     '================================================
     Private Sub btnClearMonster_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClearMonster.Click
         ' Only the remove-monster mode is selected here. No monster is removed.
-        selectedCategory = 4
+        selectedCategory = Consts.category4Monster
         selectedValue = 255
         UpdateSelectedCategory()
     End Sub
@@ -565,7 +565,7 @@ Partial Public Class Form1
     '================================================
 
     Private Sub btnClearObject_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClearObject.Click
-        selectedCategory = 5
+        selectedCategory = Consts.category5Object
         selectedValue = 255
         UpdateSelectedCategory()
     End Sub
@@ -640,7 +640,7 @@ Partial Public Class Form1
 
     Private Sub btnNoSleep(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim tmpButton As Button = sender
-        selectedCategory = 6
+        selectedCategory = Consts.category6NoSleep
         ' Only btnNoSleepFlag selects adding. Any other sender selects removal.
         If tmpButton.Name = "btnNoSleepFlag" Then
             selectedValue = 0
@@ -655,7 +655,7 @@ Partial Public Class Form1
     '================================================
     Private Sub btnAutoEventClick(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim tmpButton As Button = sender
-        selectedCategory = 8
+        selectedCategory = Consts.category8AutoEvent
         selectedValue = 0
         ' Only btnAutoEventRemove selects removal.
         If tmpButton.Name = "btnAutoEventRemove" Then selectedValue = 255
@@ -665,7 +665,7 @@ Partial Public Class Form1
 
     Private Sub btnEvents_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim tmpButton As Button = sender
-        selectedCategory = 7
+        selectedCategory = Consts.category7Event
         selectedValue = 0
         If tmpButton.Name = "btnEventClear" Then selectedValue = 255
         UpdateSelectedCategory()
@@ -719,7 +719,7 @@ Partial Public Class Form1
         evtBoxNumber = evtBoxX
         evtBoxNumber += evtBoxY * 16
 
-        selectedCategory = 7
+        selectedCategory = Consts.category7Event
         ' Value 0 forces the edit path, so a double-click never removes an event.
         selectedValue = 0
 

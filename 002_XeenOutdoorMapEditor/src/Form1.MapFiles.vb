@@ -28,8 +28,8 @@ Partial Public Class Form1
                 For y = 0 To 15
                     ' The tile lookup tables sit at offsets 782-797 (LH) and 798-813 (LL), so
                     ' dataRaw must hold at least 814 bytes.
-                    .LLLookup(y) = .dataRaw(798 + y)
-                    .LHLookup(y) = .dataRaw(782 + y)
+                    .LLLookup(y) = .dataRaw(Consts.LLLookup + y)
+                    .LHLookup(y) = .dataRaw(Consts.LHLookup + y)
                 Next
 
                 ' Every tile flag is cleared here, and ProcessMOB and ProcessEvents set hasObject,
@@ -65,7 +65,7 @@ Partial Public Class Form1
         For X = 0 To xeenData.Length - 1
             ' Bit 7 of byte 781 marks an outdoor map. currentMap starts on the first one, or stays
             ' -1 if there is none.
-            If BitLookup(xeenData(X).fDAT.dataRaw(781), 7) Then
+            If BitLookup(xeenData(X).fDAT.dataRaw(Consts.outdoorMapByte), Consts.outdoorBitLocation) Then
                 xeenData(X).outdoorMap = True
                 If currentMap = -1 Then currentMap = X
             End If
@@ -511,8 +511,8 @@ Partial Public Class Form1
         ' Bytes outside the tile, extra and lookup regions are written back as they were read.
         For x = 0 To 15
             With xeenData(mapNum).fDAT
-                .dataRaw(798 + x) = .LLLookup(x)
-                .dataRaw(782 + x) = .LHLookup(x)
+                .dataRaw(Consts.LLLookup + x) = .LLLookup(x)
+                .dataRaw(Consts.LHLookup + x) = .LHLookup(x)
             End With
         Next
 

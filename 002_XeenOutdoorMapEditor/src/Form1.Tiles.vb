@@ -521,13 +521,13 @@ Partial Public Class Form1
 
         If myName.StartsWith("btnLL") Then
             myName = myName.Replace("btnLL", "")
-            selectedCategory = 1
+            selectedCategory = Consts.category1LL
         ElseIf myName.StartsWith("btnLH") Then
             myName = myName.Replace("btnLH", "")
-            selectedCategory = 2
+            selectedCategory = Consts.category2LH
         ElseIf myName.StartsWith("btnHH") Then
             myName = myName.Replace("btnHH", "")
-            selectedCategory = 3
+            selectedCategory = Consts.category3High
         End If
 
         selectedValue = Convert.ToInt32(myName)
@@ -562,25 +562,25 @@ Partial Public Class Form1
             'for a left click, then update the matching byte depending on the button clicked.
             If selectedCategory < 1 Then Exit Sub
             Select Case selectedCategory
-                Case 1  'LL
+                Case Consts.category1LL
                     xeenData(currentMap).fDAT.LL(pos) = selectedValue
-                Case 2  'LH
+                Case Consts.category2LH
                     xeenData(currentMap).fDAT.LH(pos) = selectedValue
-                Case 3  'High
+                Case Consts.category3High
                     xeenData(currentMap).fDAT.high(pos) = selectedValue
-                Case 4  'Monster
+                Case Consts.category4Monster
                     AddMonster(pos, selectedValue)
-                Case 5  'Object
+                Case Consts.category5Object
                     AddObject(pos, selectedValue, cbDirection.SelectedIndex)
-                Case 6  'No Sleep
+                Case Consts.category6NoSleep
                     AddNoSleep(pos, selectedValue)
-                Case 7   'Event
+                Case Consts.category7Event
                     If xeenData(currentMap).existsEVT = False Then
                         WarningBox("No event file (EVT) found for this map. Sorry.")
                     Else
                         AddRemoveEvent(pos)
                     End If
-                Case 8   'auto-event
+                Case Consts.category8AutoEvent
                     AutoEvent(pos, selectedValue)
             End Select
 

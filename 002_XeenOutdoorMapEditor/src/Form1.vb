@@ -106,10 +106,10 @@ Partial Public Class Form1
         Dim strC As String = ""
         ' Each neighbour is a 2-byte little-endian map number, in the order N, E, S, W from 0x302.
         ' For example, bytes 2C 01 at 0x302 give N:300.
-        strC &= "N:" & BitConverter.ToUInt16(xeenData(currentMap).fDAT.dataRaw, &H302) & " "
-        strC &= "E:" & BitConverter.ToUInt16(xeenData(currentMap).fDAT.dataRaw, &H304) & " "
-        strC &= "S:" & BitConverter.ToUInt16(xeenData(currentMap).fDAT.dataRaw, &H306) & " "
-        strC &= "W:" & BitConverter.ToUInt16(xeenData(currentMap).fDAT.dataRaw, &H308) & " "
+        strC &= "N:" & BitConverter.ToUInt16(xeenData(currentMap).fDAT.dataRaw, Consts.mapNorthLookup) & " "
+        strC &= "E:" & BitConverter.ToUInt16(xeenData(currentMap).fDAT.dataRaw, Consts.mapEastLookup) & " "
+        strC &= "S:" & BitConverter.ToUInt16(xeenData(currentMap).fDAT.dataRaw, Consts.mapSouthLookup) & " "
+        strC &= "W:" & BitConverter.ToUInt16(xeenData(currentMap).fDAT.dataRaw, Consts.mapWestLookup) & " "
 
         tbOtherMaps.Text = strC
     End Sub

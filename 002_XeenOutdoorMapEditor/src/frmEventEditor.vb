@@ -29,12 +29,12 @@ Public Class frmEventEditor
             With Form1.xeenData(Form1.currentMap).fEVT.events(i)
                 If .x = locX And .y = locY Then
                     dgEvents.Rows.Add()
-                    dgEvents.Rows(dgRow).Cells(0).Value = .x        'x
-                    dgEvents.Rows(dgRow).Cells(1).Value = .y        'y
-                    dgEvents.Rows(dgRow).Cells(2).Value = .facing   'facing
-                    dgEvents.Rows(dgRow).Cells(3).Value = .line     'line
-                    dgEvents.Rows(dgRow).Cells(4).Value = .opCode   'temp opcode
-                    dgEvents.Rows(dgRow).Cells(5).Value = ""        'temp data
+                    dgEvents.Rows(dgRow).Cells(Consts.evt0X).Value = .x        'x
+                    dgEvents.Rows(dgRow).Cells(Consts.evt1Y).Value = .y        'y
+                    dgEvents.Rows(dgRow).Cells(Consts.evt2Facing).Value = .facing   'facing
+                    dgEvents.Rows(dgRow).Cells(Consts.evt3Line).Value = .line     'line
+                    dgEvents.Rows(dgRow).Cells(Consts.evt4OpCode).Value = .opCode   'temp opcode
+                    dgEvents.Rows(dgRow).Cells(Consts.evt5Data).Value = ""        'temp data
 
                     OpCodeDisplay(dgRow)    'display the kiddie OpCode
 
@@ -45,12 +45,12 @@ Public Class frmEventEditor
                         For j = 0 To .data.Length - 1
                             ' Bytes are shown joined by ", ", and the trailing ", " is trimmed
                             ' off. {3, 10} shows as "3, 10".
-                            dgEvents.Rows(dgRow).Cells(5).Value &= .data(j) & ", "
+                            dgEvents.Rows(dgRow).Cells(Consts.evt5Data).Value &= .data(j) & ", "
                         Next j
-                        dataList = dgEvents.Rows(dgRow).Cells(5).Value
+                        dataList = dgEvents.Rows(dgRow).Cells(Consts.evt5Data).Value
                         dataList = dataList.TrimEnd(" ")
                         dataList = dataList.TrimEnd(",")
-                        dgEvents.Rows(dgRow).Cells(5).Value = dataList
+                        dgEvents.Rows(dgRow).Cells(Consts.evt5Data).Value = dataList
                     End If
 
                     dgRow += 1
@@ -71,20 +71,20 @@ Public Class frmEventEditor
         Dim num As Byte
 
         Try
-            num = Convert.ToByte(dgEvents.Rows(row).Cells(4).Value)
+            num = Convert.ToByte(dgEvents.Rows(row).Cells(Consts.evt4OpCode).Value)
         Catch ex As Exception
-            dgEvents.Rows(row).Cells(6).Value = "--ERROR--"
+            dgEvents.Rows(row).Cells(Consts.evt6OpCodeInfo).Value = "--ERROR--"
             Exit Sub
         End Try
         ' Opcode n is named by evtOpCodeLookup(n - 1), so 0 has no entry and the info column is
         ' left as it is.
         If num = 0 Then Exit Sub
         If (num - 1) > Form1.evtOpCodeLookup.Length - 1 Then
-            dgEvents.Rows(row).Cells(6).Value = "[??]"
+            dgEvents.Rows(row).Cells(Consts.evt6OpCodeInfo).Value = "[??]"
             Exit Sub
         End If
 
-        dgEvents.Rows(row).Cells(6).Value = Form1.evtOpCodeLookup(num - 1).name
+        dgEvents.Rows(row).Cells(Consts.evt6OpCodeInfo).Value = Form1.evtOpCodeLookup(num - 1).name
     End Sub
 
     '####################################################################################################################
@@ -97,8 +97,8 @@ Public Class frmEventEditor
         If row = -1 Then Exit Sub
         info = ""
 
-        If dgEvents.Rows(row).Cells(4).Value Is Nothing Then Exit Sub
-        opCode = Convert.ToByte(dgEvents.Rows(row).Cells(4).Value)
+        If dgEvents.Rows(row).Cells(Consts.evt4OpCode).Value Is Nothing Then Exit Sub
+        opCode = Convert.ToByte(dgEvents.Rows(row).Cells(Consts.evt4OpCode).Value)
         ' The same n - 1 mapping as OpCodeDisplay. Values outside 1..Length leave the label
         ' unchanged.
         If opCode = 0 OrElse opCode > Form1.evtOpCodeLookup.Length Then Exit Sub
@@ -125,7 +125,7 @@ Public Class frmEventEditor
         ' Stops at Count - 2 to skip the new-row placeholder. Lines are renumbered 0, 1, 2... in
         ' grid order.
         For i = 0 To dgEvents.Rows.Count - 2
-            dgEvents.Rows(i).Cells(3).Value = i
+            dgEvents.Rows(i).Cells(Consts.evt3Line).Value = i
         Next i
     End Sub
     Private Sub dgEvents_RowsAdded(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsAddedEventArgs) Handles dgEvents.RowsAdded
@@ -143,19 +143,19 @@ Public Class frmEventEditor
         Dim i As Integer
 
         For i = 0 To dgEvents.Rows.Count - 2
-            dgEvents.Rows(i).Cells(3).Value = i
+            dgEvents.Rows(i).Cells(Consts.evt3Line).Value = i
         Next i
 
-        dgEvents.Rows(rowAdd).Cells(0).Value = locX
-        dgEvents.Rows(rowAdd).Cells(1).Value = locY
-        dgEvents.Rows(rowAdd).Cells(2).Value = facing
+        dgEvents.Rows(rowAdd).Cells(Consts.evt0X).Value = locX
+        dgEvents.Rows(rowAdd).Cells(Consts.evt1Y).Value = locY
+        dgEvents.Rows(rowAdd).Cells(Consts.evt2Facing).Value = facing
 
         runningUpdate = False
     End Sub
     Private Sub dgEvents_UserAddedRow(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowEventArgs) Handles dgEvents.UserAddedRow
         ' Mono adds the line the user typed without raising RowsAdded: it raises this as the current
         ' cell moves on to the next new row, so the line just added, still without its x, is above it.
-        If e.Row.Index < 1 OrElse dgEvents.Rows(e.Row.Index - 1).Cells(0).Value IsNot Nothing Then Exit Sub
+        If e.Row.Index < 1 OrElse dgEvents.Rows(e.Row.Index - 1).Cells(Consts.evt0X).Value IsNot Nothing Then Exit Sub
         dgEvents_RowsAdded(sender, New DataGridViewRowsAddedEventArgs(e.Row.Index, 1))
         dgEvents_CellValueChanged(sender, New DataGridViewCellEventArgs(4, e.Row.Index - 1))
     End Sub
@@ -167,7 +167,7 @@ Public Class frmEventEditor
         Dim val As Integer
 
         'check for a non-numeric value in the "OpCode" row. first column = 0
-        If e.ColumnIndex = 4 Then
+        If e.ColumnIndex = Consts.evt4OpCode Then
             ' A non-numeric opcode becomes 1, then the value is clamped to 1..255. It is written back
             ' while runningUpdate is True, as Mono raises CellValueChanged again for every write.
             runningUpdate = True
@@ -211,14 +211,14 @@ Public Class frmEventEditor
         For i = 0 To dgEvents.Rows.Count - 2
             ' Only rows up to Count - 2 are read, because the last grid row is the empty new-row
             ' placeholder. The upper bound i - 2 gives one slot per real row.
-            aryEvent(i).x = ReturnByte(dgEvents.Rows(i).Cells(0).Value)         'x
-            aryEvent(i).y = ReturnByte(dgEvents.Rows(i).Cells(1).Value)         'y
-            aryEvent(i).facing = ReturnByte(dgEvents.Rows(i).Cells(2).Value)    'facing
-            aryEvent(i).line = ReturnByte(dgEvents.Rows(i).Cells(3).Value)      'line
-            aryEvent(i).opCode = ReturnByte(dgEvents.Rows(i).Cells(4).Value)    'opcode
+            aryEvent(i).x = ReturnByte(dgEvents.Rows(i).Cells(Consts.evt0X).Value)         'x
+            aryEvent(i).y = ReturnByte(dgEvents.Rows(i).Cells(Consts.evt1Y).Value)         'y
+            aryEvent(i).facing = ReturnByte(dgEvents.Rows(i).Cells(Consts.evt2Facing).Value)    'facing
+            aryEvent(i).line = ReturnByte(dgEvents.Rows(i).Cells(Consts.evt3Line).Value)      'line
+            aryEvent(i).opCode = ReturnByte(dgEvents.Rows(i).Cells(Consts.evt4OpCode).Value)    'opcode
 
             'do we have any data?
-            If hasData(dgEvents.Rows(i).Cells(5).Value) Then
+            If hasData(dgEvents.Rows(i).Cells(Consts.evt5Data).Value) Then
                 aryEvent(i).hasData = True
                 ObtainData(i)
             End If
@@ -278,7 +278,7 @@ Public Class frmEventEditor
         Dim pos As Integer
 
         'parse string into byte arrays
-        c = dgEvents.Rows(evtNum).Cells(5).Value  'convert string to char array
+        c = dgEvents.Rows(evtNum).Cells(Consts.evt5Data).Value  'convert string to char array
         Dim j As UInt16 = 0
 
         'deal with char array, parsing through it to pull out byte values
@@ -394,7 +394,7 @@ Public Class frmEventEditor
         Dim value As Integer
 
         ' Only the Facing column header opens the prompt. Accepted values are 0..4.
-        If e.ColumnIndex <> 2 Then Exit Sub
+        If e.ColumnIndex <> Consts.evt2Facing Then Exit Sub
         input = InputBox("Enter new 'facing' value:" & vbCrLf & "0: South" & vbCrLf & "1: West" & vbCrLf & "2: North" & vbCrLf & "3: East" & vbCrLf & "4: All", _
                          "Facing", "4")
 
@@ -411,7 +411,7 @@ Public Class frmEventEditor
         If dgEvents.Rows.Count < 2 Then Exit Sub
 
         For value = 0 To dgEvents.Rows.Count - 2
-            dgEvents.Rows(value).Cells(2).Value = facing
+            dgEvents.Rows(value).Cells(Consts.evt2Facing).Value = facing
         Next value
     End Sub
 
@@ -474,7 +474,7 @@ Public Class frmEventEditor
 
         ' Line numbers follow grid order and skip the placeholder row.
         For i = 0 To dgEvents.Rows.Count - 2
-            dgEvents.Rows(i).Cells(3).Value = i
+            dgEvents.Rows(i).Cells(Consts.evt3Line).Value = i
         Next i
     End Sub
 End Class
