@@ -276,7 +276,7 @@ Partial Public Class Form1
 
     Private Sub contextLL_ItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) _
     Handles contextLL.ItemClicked
-        Dim xBtn As UInt16
+        Dim mapPos As UInt16
         ' Button names carry the lookup index, e.g. "btnLL7" gives slot 7.
         Dim valuePos As Byte = Convert.ToByte(contextLL.SourceControl.Name.Replace("btnLL", ""))
         'the byte value for the array, matching the name of the button pressed
@@ -289,10 +289,10 @@ Partial Public Class Form1
 
         xeenData(currentMap).fDAT.LLLookup(valuePos) = replacementLL
         btnLL(valuePos).Image = picsLL(xeenData(currentMap).fDAT.LLLookup(valuePos))
-        ' xBtn is UInt16 because a Byte loop to 255 would overflow on its last increment. Every
+        ' mapPos is UInt16 because a Byte loop to 255 would overflow on its last increment. Every
         ' tile is redrawn because any tile using this lookup slot now shows a different image.
-        For xBtn = 0 To 255
-            OverlayImage(currentMap, xBtn)
+        For mapPos = 0 To 255
+            OverlayImage(currentMap, mapPos)
         Next
 
         DrawMap(currentMap, True)
@@ -300,14 +300,14 @@ Partial Public Class Form1
     End Sub
     Private Sub contextLH_ItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) _
     Handles contextLH.ItemClicked
-        Dim xBtn As UInt16
+        Dim mapPos As UInt16
         Dim valuePos As Byte = Convert.ToByte(contextLH.SourceControl.Name.Replace("btnLH", ""))
 
         ' LH menu items are numbered from 17, so "ToolStripMenuItem20" becomes terrain value 3.
         xeenData(currentMap).fDAT.LHLookup(valuePos) = Convert.ToByte(Convert.ToInt16(e.ClickedItem.Name.Replace("ToolStripMenuItem", "")) - 17)
         btnLH(valuePos).Image = picsLH(xeenData(currentMap).fDAT.LHLookup(valuePos))
-        For xBtn = 0 To 255
-            OverlayImage(currentMap, xBtn)
+        For mapPos = 0 To 255
+            OverlayImage(currentMap, mapPos)
         Next
 
         DrawMap(currentMap, True)
@@ -315,7 +315,7 @@ Partial Public Class Form1
     End Sub
     Private Sub contextLHc_ItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) _
     Handles contextLHc.ItemClicked
-        Dim xBtn As UInt16
+        Dim mapPos As UInt16
         Dim valuePos As Byte = Convert.ToByte(contextLHc.SourceControl.Name.Replace("btnLH", ""))
         ' This menu's items are numbered from 33, so "ToolStripMenuItem35" becomes terrain value
         ' 2.
@@ -326,8 +326,8 @@ Partial Public Class Form1
 
         xeenData(currentMap).fDAT.LHLookup(valuePos) = replacementLH
         btnLH(valuePos).Image = picsLH(xeenData(currentMap).fDAT.LHLookup(valuePos))
-        For xBtn = 0 To 255
-            OverlayImage(currentMap, xBtn)
+        For mapPos = 0 To 255
+            OverlayImage(currentMap, mapPos)
         Next
 
         DrawMap(currentMap, True)

@@ -270,9 +270,9 @@ Public Class frmEventEditor
     Private Sub ObtainData(ByVal evtNum As Integer)
         Dim c() As Char
         Dim i As UInt16 = 0
-        Dim tempInt() As Byte
+        Dim digits() As Byte
         Dim bFound As Boolean = False
-        Dim tempInt2() As Byte
+        Dim dataBytes() As Byte
         Dim tempVal As Integer
         Dim mult As Integer
         Dim pos As Integer
@@ -287,13 +287,13 @@ Public Class frmEventEditor
                 If bFound Then
                     j += 1
                     If j < 3 Then
-                        ReDim Preserve tempInt(j)
-                        tempInt(j) = Convert.ToByte(Integer.Parse(d))   'convert char to string then to byte int
+                        ReDim Preserve digits(j)
+                        digits(j) = Convert.ToByte(Integer.Parse(d))   'convert char to string then to byte int
                     End If
                 Else
                     bFound = True
-                    ReDim tempInt(0)
-                    tempInt(0) = Convert.ToByte(Integer.Parse(d))
+                    ReDim digits(0)
+                    digits(0) = Convert.ToByte(Integer.Parse(d))
                     j = 0
                 End If
             Else
@@ -304,14 +304,14 @@ Public Class frmEventEditor
                     mult = 1
                     ' Rebuilds the number from its digits, last digit first. For {3,0,7}: 7*1 +
                     ' 0*10 + 3*100 = 307.
-                    For pos = tempInt.Length - 1 To 0 Step -1   'rip through the array backwards
-                        tempVal += tempInt(pos) * mult
+                    For pos = digits.Length - 1 To 0 Step -1   'rip through the array backwards
+                        tempVal += digits(pos) * mult
                         mult *= 10
                     Next pos
                     If tempVal < 0 Then tempVal = 0
                     If tempVal > 255 Then tempVal = 255
-                    ReDim Preserve tempInt2(i)
-                    tempInt2(i) = Convert.ToByte(tempVal)
+                    ReDim Preserve dataBytes(i)
+                    dataBytes(i) = Convert.ToByte(tempVal)
                     i += 1
                 End If
             End If
@@ -322,19 +322,19 @@ Public Class frmEventEditor
             'calculate value
             tempVal = 0
             mult = 1
-            For pos = tempInt.Length - 1 To 0 Step -1   'rip through the array backwards
-                tempVal += tempInt(pos) * mult
+            For pos = digits.Length - 1 To 0 Step -1   'rip through the array backwards
+                tempVal += digits(pos) * mult
                 mult *= 10
             Next pos
             If tempVal < 0 Then tempVal = 0
             If tempVal > 255 Then tempVal = 255
-            ReDim Preserve tempInt2(i)
-            tempInt2(i) = Convert.ToByte(tempVal)
+            ReDim Preserve dataBytes(i)
+            dataBytes(i) = Convert.ToByte(tempVal)
             i += 1
         End If
 
-        ' Called only when hasData found a digit, so tempInt2 has at least one element.
-        aryEvent(evtNum).data = tempInt2
+        ' Called only when hasData found a digit, so dataBytes has at least one element.
+        aryEvent(evtNum).data = dataBytes
     End Sub
     Private Function hasData(ByVal input As String) As Boolean
         'determine if this string has data. looking for anything that is numeric
