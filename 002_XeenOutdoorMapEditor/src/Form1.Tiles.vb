@@ -319,7 +319,6 @@ Partial Public Class Form1
         picsHigh(17) = My.Resources.L49     'bitmap is 28x24
 
         Dim leftOffset As Integer
-        Dim topOffset As Integer
         Dim width As Integer = 28
         Dim height As Integer = 24
         Dim centerX As Integer
@@ -328,10 +327,8 @@ Partial Public Class Form1
         ' Eight 28-pixel buttons with 2-pixel gaps span 8 * 28 + 7 * 2 = 238 pixels, so leftOffset
         ' centres a row in the group box.
         leftOffset = Math.Floor((grpTerrain.Width - ((width * 8) + 14)) / 2)
-        topOffset = Math.Floor((grpTerrain.Height - ((height * 2) + 2)) / 2)
 
         centerX = leftOffset
-        centerY = topOffset
 
         centerY = 15
         For x = 0 To 15
@@ -362,10 +359,8 @@ Partial Public Class Form1
         grpLH.Height = grpTerrain.Height
         grpLH.Width = grpTerrain.Width
         leftOffset = Math.Floor((grpTerrain.Width - ((width * 8) + 14)) / 2)
-        topOffset = Math.Floor((grpTerrain.Height - ((height * 2) + 2)) / 2)
 
         centerX = leftOffset
-        centerY = topOffset
 
         centerY = 15
         For x = 0 To 15
@@ -395,10 +390,8 @@ Partial Public Class Form1
         ' The high palette holds nine buttons per row, wrapping after x = 8, so it is centred on a
         ' nine-button width.
         leftOffset = Math.Floor((grpTerrain.Width - ((width * 9) + 14)) / 2)
-        topOffset = Math.Floor((grpTerrain.Height - ((height * 2) + 2)) / 2)
 
         centerX = leftOffset
-        centerY = topOffset
 
         centerY = 15
         For x = 0 To 17
