@@ -5,11 +5,11 @@ Public Class Form1
     '======================================================================
     Const prevDirFile As String = "prevDir.txt"
 
-    Dim zeroByte As Byte = Convert.ToByte(0)
-    Dim oneByte As Byte = Convert.ToByte(1)
-    Dim twoByte As Byte = Convert.ToByte(2)
-    Dim fourByte As Byte = Convert.ToByte(4)
-    Dim maxByte As Byte = Convert.ToByte(255)
+    Dim zeroByte As Byte = 0
+    Dim oneByte As Byte = 1
+    Dim twoByte As Byte = 2
+    Dim fourByte As Byte = 4
+    Dim maxByte As Byte = 255
 
     Dim rootDir As String
 
