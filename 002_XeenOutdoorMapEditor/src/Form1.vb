@@ -414,19 +414,20 @@ Partial Public Class Form1
                 ErrBox("No map (.DAT) files found.")
                 Exit Sub
             End If
-            ' There is one entry per DAT file, in the order GetFiles returns them.
+            ' There is one entry per DAT file, in the order GetFiles returns them. The entries
+            ' left over by skipped names are cut off after the loop.
             ReDim xeenData(aryFi.Length - 1)
 
             For Each fi In aryFi
                 ' The file name is stripped down to its number, so "MAZE0005.DAT" gives 5 and
-                ' "MAZEX123.DAT" gives 123. Any other leftover character makes Convert.ToUInt16
-                ' throw.
+                ' "MAZEX123.DAT" gives 123. A name that leaves anything else, such as a renamed
+                ' copy, is skipped.
                 s = fi.Name.ToUpper
                 s = s.Replace(".DAT", "")
                 s = s.Replace("MAZE", "")
                 s = s.Replace("X", "")
 
-                mapNum = Convert.ToUInt16(s)
+                If Not UInt16.TryParse(s, mapNum) Then Continue For
 
                 With xeenData(ctr)
                     .mapNumber = mapNum
@@ -464,6 +465,7 @@ Partial Public Class Form1
                 End With
                 ctr += 1
             Next
+            ReDim Preserve xeenData(ctr - 1)
             'Parse each file one by one...
             For x As UInt16 = 0 To xeenData.Length - 1
                 fs = New FileStream(xeenData(x).fDAT.fileName, FileMode.Open)
