@@ -656,7 +656,7 @@ Partial Public Class Form1
     ''' under an object ends up empty. An object at (x, y) sets tile y * 16 + x, so (3, 2) gives 35.
     ''' </summary>
     Private Sub RebuildMM()
-        Dim i As UShort
+        Dim i As Integer
         Dim mmID As UShort
         Dim x As Byte
         Dim y As Byte
@@ -686,6 +686,7 @@ Partial Public Class Form1
         Next i
 
         DrawMap(currentMap, True)
+        Changed()
     End Sub
 
 End Class

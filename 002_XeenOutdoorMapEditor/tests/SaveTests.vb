@@ -49,7 +49,7 @@ Public Class SaveTests
     End Sub
 
     <Fact>
-    Public Sub AMapSavedWithNoObjectsReopensAndTakesNewOnes()
+    Public Sub AMapSavedWithNoObjectsReopensRebuildsAnEmptyMiniMapAndTakesNewOnes()
         Dim maps As String = Ui.NewFolder()
         WriteMap(maps, 5)
         Ui.Run(Sub()
@@ -57,6 +57,9 @@ Public Class SaveTests
                    f.TabControl1.SelectedTab = f.TabPage_Objects
                    f.btnClearObject.PerformClick()
                    Mouse(Tile(f, 34), MouseButtons.Left)
+                   f.TabControl1.SelectedTab = f.TabPage_Terrain
+                   CType(f.grpMM.Controls("btnHH5"), Button).PerformClick()
+                   Mouse(Tile(f, 0), MouseButtons.Left)
                    f.btnSave.PerformClick()
 
                    f = Open(maps)
@@ -64,6 +67,12 @@ Public Class SaveTests
                    Assert.Equal(0, f.dgObjects.Rows.Count)
                    Assert.Contains(Map(f).fMOB.monsters.items, Function(m) m.x = 1 AndAlso m.y = 1)
                    f.TabControl1.SelectedTab = f.TabPage_Objects
+                   ' With no objects the rebuild clears the High layer, and Save writes it.
+                   Ui.Answer("Yes")
+                   f.btnRebuildMM.PerformClick()
+                   Assert.Equal("Modified", f.lblModified.Text)
+                   f.btnSave.PerformClick()
+                   Assert.Equal(0, File.ReadAllBytes(Path.Combine(maps, "MAZE0005.DAT"))(1))
                    Mouse(f.TabPage_Objects.Controls("btnObj0"), MouseButtons.Left, "OnMouseUp")
                    Mouse(Tile(f, 41), MouseButtons.Left)
                    Assert.Contains(Map(f).fMOB.objects.items, Function(o) o.x = 9 AndAlso o.y = 2)
